@@ -1,0 +1,4 @@
+Option Strict Off
+
+Class txtBirth
+End Class
