@@ -57,7 +57,7 @@ Partial Module FAHSM1
                     ' A date already in N_DATA keeps the caller's entry and the file row is
                     ' dropped. Because N_DATA grows inside this loop, a date repeated in the file
                     ' is added only once, and the first one wins.
-                    If Not N_DATA.Any(Of I_ImpData)(Function(x) x.SetDate = DATA(i).SetDate) Then
+                    If Not N_DATA.Any(Function(x) x.SetDate = DATA(i).SetDate) Then
                         N_DATA.Add(DATA(i))
                     End If
                 Next

@@ -28,7 +28,6 @@ Partial Friend Class VALRIRO020
     Public Property SecName As String
     Public Property ImpData As String
     Public Property ExPass As String
-    Public Property SelectName As String
 
     Private Sub VALRIRO020_Load(eventSender As Object, eventArgs As EventArgs) Handles MyBase.Load
         Dim pt As New System.Drawing.Drawing2D.GraphicsPath

@@ -1,0 +1,2 @@
+Public Class VALRIRO090
+End Class

@@ -1,0 +1,2 @@
+Public Class VALRIRO110
+End Class

@@ -1,0 +1,3 @@
+Public Class VALRIRO111
+    Public Property FileName As String
+End Class
