@@ -430,7 +430,7 @@ Friend Module FAComST
         sPath = Reflection.Assembly.GetExecutingAssembly.Location
 
         '表示したいフォルダ名を得る
-        i_POS = InStrRev(sPath, "\")
+        i_POS = Math.Max(InStrRev(sPath, "\"), InStrRev(sPath, "/"))
         If i_POS = 0 Then
             i_POS = Len(sPath)
         Else
@@ -459,7 +459,7 @@ Friend Module FAComST
         End If
 
         '表示したいフォルダ名を得る
-        i_POS = InStrRev(sBUF, "\")
+        i_POS = Math.Max(InStrRev(sBUF, "\"), InStrRev(sBUF, "/"))
         If i_POS = 0 Then
             i_POS = 1
         Else
