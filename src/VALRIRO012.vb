@@ -124,9 +124,9 @@ Public Class VALRIRO012
                 End Using
                 '↑やり方逆すり違えるな！！
 
-                Dim pathsVal As New List(Of String)(filePath.Split("\"))
+                Dim pathsVal As New List(Of String)(filePath.Split(System.IO.Path.DirectorySeparatorChar))
                 pathsVal.RemoveAt(pathsVal.Count - 1)
-                backpath = String.Join("\", pathsVal)
+                backpath = String.Join(System.IO.Path.DirectorySeparatorChar, pathsVal)
 
                 Dim paths_sw As New System.IO.StreamWriter(pathpath, False, System.Text.Encoding.GetEncoding("Shift_JIS"))
                 'ファイルを上書きする
