@@ -4,6 +4,7 @@ set -e
 cd "$(dirname "$0")/.."
 bash scripts/setup.sh
 . scripts/display.sh
+. scripts/printer.sh
 dotnet build src/VALRIRO.vbproj -v q -nologo
 export APPDATA="${APPDATA:-$HOME/.valriro}"
 mkdir -p "$APPDATA"

@@ -4,4 +4,5 @@ set -e
 cd "$(dirname "$0")/.."
 bash scripts/setup.sh
 . scripts/display.sh
+. scripts/printer.sh
 dotnet test tests/VALRIRO.Tests/VALRIRO.Tests.vbproj

@@ -147,6 +147,8 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             If ChartAreas.Count = 0 Then Return
             Dim area = ChartAreas(0)
             Dim shown = Series.Where(Function(s) s.Points.Count > 0).ToList()
+            ' A chart nothing has drawn on (no points, no axis title) stays blank.
+            If shown.Count = 0 AndAlso area.AxisX.Title = "" Then Return
             Dim legendFont = If(Legends.Count > 0 AndAlso Legends(0).Font IsNot Nothing, Legends(0).Font, Font)
             Dim legendWidth = If(Legends.Count > 0 AndAlso shown.Count > 0, CInt(shown.Max(Function(s) g.MeasureString(s.Name, legendFont).Width)) + 40, 0)
             Dim plot As New Rectangle(60, 30, Width - 80 - legendWidth, Height - 70)
