@@ -6,24 +6,26 @@ Public Class BASE
     Public BaseName As String
     Public BaseBirth As String
     Public BaseSex As String
-    Public BaseMenarche As String
-    Public BaseFatherBirth As String
+    ' The date fields start empty: fn_imp_BaseDataSet puts them into MaskedTextBox.Text, which Mono's
+    ' MaskedTextBox refuses when it is Nothing (an optional date left blank in the workbook).
+    Public BaseMenarche As String = ""
+    Public BaseFatherBirth As String = ""
     Public BaseFatherHeight As String
-    Public BaseMotherBirth As String
+    Public BaseMotherBirth As String = ""
     Public BaseMotherHeight As String
-    Public BaseBrotherBirth1 As String
+    Public BaseBrotherBirth1 As String = ""
     Public BaseBrotherSex1 As String
     Public BaseBrotherHeight1 As String
     Public BaseBrotherWeight1 As String
-    Public BaseBrotherBirth2 As String
+    Public BaseBrotherBirth2 As String = ""
     Public BaseBrotherSex2 As String
     Public BaseBrotherHeight2 As String
     Public BaseBrotherWeight2 As String
-    Public BaseBrotherBirth3 As String
+    Public BaseBrotherBirth3 As String = ""
     Public BaseBrotherSex3 As String
     Public BaseBrotherHeight3 As String
     Public BaseBrotherWeight3 As String
-    Public BaseBrotherBirth4 As String
+    Public BaseBrotherBirth4 As String = ""
     Public BaseBrotherSex4 As String
     Public BaseBrotherHeight4 As String
     Public BaseBrotherWeight4 As String

@@ -5,6 +5,12 @@ Partial Class VALRIRO101
     'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        ' Load disposes the form, but Mono's ShowDialog goes on using it after Load: while the dialog
+        ' is still modal, the Dispose waits for the first idle moment after it has closed.
+        If disposing AndAlso Modal Then
+            AddHandler Application.Idle, AddressOf DisposeWhenClosed
+            Return
+        End If
         Try
             If disposing AndAlso components IsNot Nothing Then
                 components.Dispose()
@@ -12,6 +18,12 @@ Partial Class VALRIRO101
         Finally
             MyBase.Dispose(disposing)
         End Try
+    End Sub
+
+    Private Sub DisposeWhenClosed(sender As Object, e As EventArgs)
+        If Modal Then Return
+        RemoveHandler Application.Idle, AddressOf DisposeWhenClosed
+        Dispose()
     End Sub
 
     'Windows フォーム デザイナーで必要です。
