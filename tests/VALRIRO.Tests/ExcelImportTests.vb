@@ -49,9 +49,9 @@ Public Class ExcelImportTests
     End Function
 
     ''' <summary>VALRIRO101 works inside its Load, where it is already visible: a dialog it opens comes after it.</summary>
-    Private Shared ReadOnly Progress As Action(Of Form) = Sub(f) Exit Sub
+    Friend Shared ReadOnly Progress As Action(Of Form) = Sub(f) Exit Sub
 
-    Private Shared Function Import(app As AppFixture, f As VALRIRO020, file As String, ParamArray dialogs As Action(Of Form)()) As String
+    Friend Shared Function Import(app As AppFixture, f As VALRIRO020, file As String, ParamArray dialogs As Action(Of Form)()) As String
         Dim n = app.Messages.Count
         app.Dialogs.Enqueue(Pick(file))
         For Each d In dialogs
