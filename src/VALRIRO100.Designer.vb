@@ -38,7 +38,7 @@ Partial Class VALRIRO100
         Me.Panel1.Dock = System.Windows.Forms.DockStyle.Top
         Me.Panel1.Location = New System.Drawing.Point(0, 0)
         Me.Panel1.Name = "Panel1"
-        Me.Panel1.Size = New System.Drawing.Size(364, 34)
+        Me.Panel1.Size = New System.Drawing.Size(444, 34)
         Me.Panel1.TabIndex = 0
         '
         'Label1
@@ -46,7 +46,7 @@ Partial Class VALRIRO100
         Me.Label1.AutoSize = True
         Me.Label1.Font = New System.Drawing.Font("ＭＳ ゴシック", 14.25!, System.Drawing.FontStyle.Bold)
         Me.Label1.ForeColor = System.Drawing.Color.White
-        Me.Label1.Location = New System.Drawing.Point(114, 8)
+        Me.Label1.Location = New System.Drawing.Point(154, 8)
         Me.Label1.Name = "Label1"
         Me.Label1.Size = New System.Drawing.Size(138, 19)
         Me.Label1.TabIndex = 0
@@ -57,7 +57,7 @@ Partial Class VALRIRO100
         Me.Label2.Font = New System.Drawing.Font("MS UI Gothic", 12.0!)
         Me.Label2.Location = New System.Drawing.Point(12, 44)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(340, 40)
+        Me.Label2.Size = New System.Drawing.Size(420, 40)
         Me.Label2.TabIndex = 1
         Me.Label2.Text = "インポートファイルはパスワードで保護されています。" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "パスワードを入力してください。"
         '
@@ -68,7 +68,7 @@ Partial Class VALRIRO100
         Me.TextBox1.Location = New System.Drawing.Point(16, 92)
         Me.TextBox1.Name = "TextBox1"
         Me.TextBox1.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
-        Me.TextBox1.Size = New System.Drawing.Size(332, 23)
+        Me.TextBox1.Size = New System.Drawing.Size(412, 23)
         Me.TextBox1.TabIndex = 2
         '
         'Button1
@@ -77,7 +77,7 @@ Partial Class VALRIRO100
         Me.Button1.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Button1.Font = New System.Drawing.Font("MS UI Gothic", 12.0!)
         Me.Button1.ForeColor = System.Drawing.Color.White
-        Me.Button1.Location = New System.Drawing.Point(172, 130)
+        Me.Button1.Location = New System.Drawing.Point(252, 130)
         Me.Button1.Name = "Button1"
         Me.Button1.Size = New System.Drawing.Size(80, 27)
         Me.Button1.TabIndex = 3
@@ -90,7 +90,7 @@ Partial Class VALRIRO100
         Me.Button2.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.Button2.Font = New System.Drawing.Font("MS UI Gothic", 12.0!)
         Me.Button2.ForeColor = System.Drawing.Color.White
-        Me.Button2.Location = New System.Drawing.Point(268, 130)
+        Me.Button2.Location = New System.Drawing.Point(348, 130)
         Me.Button2.Name = "Button2"
         Me.Button2.Size = New System.Drawing.Size(80, 27)
         Me.Button2.TabIndex = 4
@@ -104,7 +104,7 @@ Partial Class VALRIRO100
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.White
         Me.CancelButton = Me.Button2
-        Me.ClientSize = New System.Drawing.Size(364, 170)
+        Me.ClientSize = New System.Drawing.Size(444, 170)
         Me.Controls.Add(Me.Button2)
         Me.Controls.Add(Me.Button1)
         Me.Controls.Add(Me.TextBox1)
