@@ -5,4 +5,9 @@ cd "$(dirname "$0")/.."
 bash scripts/setup.sh
 . scripts/display.sh
 . scripts/printer.sh
-dotnet test tests/VALRIRO.Tests/VALRIRO.Tests.vbproj
+dotnet build tests/VALRIRO.Tests/VALRIRO.Tests.vbproj
+# The tests run with a home of their own, holding the Desktop folder that Mono's file dialogs open
+# first and none of the dialog settings that Mono keeps from earlier runs.
+home=$(mktemp -d)
+mkdir -p "$home/Desktop"
+HOME="$home" dotnet test --no-build tests/VALRIRO.Tests/VALRIRO.Tests.vbproj

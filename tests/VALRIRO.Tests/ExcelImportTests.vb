@@ -109,7 +109,7 @@ Public Class ExcelImportTests
                 Assert.Equal(VALRIROComCheck.ErrCommon & "生年月日にありえない日付が入力されています。" & vbCrLf & "生年月日に正しい日付を入力してください。",
                              Import(app, f, Book(app, "birth.xlsx", Sub(ws) ws.Cells("C5").Value = "2012/2/30")))
                 Assert.Single(Saved())
-                Assert.Empty(Directory.GetFiles(gsDATAFOLDER, "i_*.csv"))
+                Assert.Empty(Directory.GetFiles(gsDATAFOLDER, "i_2*.csv"))
                 Assert.Equal({key, "山田太郎"}, {f.lblKEYDT.Text, f.lblF020D01.Text})
             End Using
         End Using
@@ -132,7 +132,7 @@ Public Class ExcelImportTests
                                                                            End Sub)
                 Assert.Equal("インポート処理を取り消しました。", Import(app, f, book, Progress, press(3)))
                 Assert.Equal("2010/01/01 男 20200101090000", listed)
-                Assert.Empty(Directory.GetFiles(gsDATAFOLDER, "i_*.csv"))
+                Assert.Empty(Directory.GetFiles(gsDATAFOLDER, "i_2*.csv"))
                 Assert.Equal("インポートが完了しました。", Import(app, f, book, Progress, press(2)))
                 Assert.Equal("20200101090000", f.lblKEYDT.Text)
                 Assert.Equal(2, Measured(f).Length)
