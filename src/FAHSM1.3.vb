@@ -56,7 +56,7 @@ Partial Module FAHSM1
             Try
                 If fn_Check_SeiSpa(frmFM) Then
                     .PictureBox1.Visible = True
-                    .PictureBox1.Image = System.Drawing.Bitmap.FromFile(System.Environment.CurrentDirectory & "\\sc01.png")
+                    .PictureBox1.Image = System.Drawing.Bitmap.FromFile(System.Environment.CurrentDirectory & "/sc01.png")
                 Else
                     .PictureBox1.Visible = False
                 End If
@@ -68,7 +68,7 @@ Partial Module FAHSM1
             Try
                 If fn_Check_TaiCurv(frmFM) Then
                     .PictureBox2.Visible = True
-                    .PictureBox2.Image = System.Drawing.Bitmap.FromFile(System.Environment.CurrentDirectory & "\\sc02.png")
+                    .PictureBox2.Image = System.Drawing.Bitmap.FromFile(System.Environment.CurrentDirectory & "/sc02.png")
                 Else
                     .PictureBox2.Visible = False
                 End If
@@ -82,7 +82,7 @@ Partial Module FAHSM1
                     .PictureBox3.Visible = True
                     ' The alert text is drawn onto the loaded image at x 34, with lines at y 14,
                     ' 33 and 53. The bitmap is not disposed because the picture box keeps it.
-                    Dim bMp As Bitmap = New Bitmap(System.Environment.CurrentDirectory & "\\sc03.png")
+                    Dim bMp As Bitmap = New Bitmap(System.Environment.CurrentDirectory & "/sc03.png")
                     Dim g As Graphics = Graphics.FromImage(bMp)
                     Dim s1 As String = cfn_GetSINI("BODYFATPARCENTAGE", "ALARTMSG1", "")
                     Dim s2 As String = cfn_GetSINI("BODYFATPARCENTAGE", "ALARTMSG2", "")

@@ -22,7 +22,7 @@ Public Class VALRIRO010
             pnlSPLASH_IMG.Width = pnlSPLASH.Width : pnlSPLASH_IMG.Height = pnlSPLASH.Height - 40
             pnlSPLASH_IMG.Visible = True
             pnlSPLASH_IMG.BackgroundImageLayout = ImageLayout.Center
-            pnlSPLASH_IMG.BackgroundImage = System.Drawing.Image.FromFile(gsDATAFOLDER & "splash01.png")
+            pnlSPLASH_IMG.BackgroundImage = System.Drawing.Image.FromFile(gsDATAFOLDER.Replace("\", "/") & "splash01.png")
             chbF010SPLASH.Checked = False
             pnlSPLASH.Visible = True
             chbF010SPLASH.Top = pnlSPLASH.Height - 30

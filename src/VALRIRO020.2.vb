@@ -100,7 +100,7 @@ Partial Friend Class VALRIRO020
             pnlSPLASH.Height = Me.Height - 40
             pnlSPLASH.Visible = True
             pnlSPLASH.BackgroundImageLayout = ImageLayout.Center
-            pnlSPLASH.BackgroundImage = Image.FromFile(FAComST.gsDATAFOLDER & "splash99.png")
+            pnlSPLASH.BackgroundImage = Image.FromFile(FAComST.gsDATAFOLDER.Replace("\", "/") & "splash99.png")
             FAComST.csb_DoEvents()
             Thread.Sleep(1000)
         End If
