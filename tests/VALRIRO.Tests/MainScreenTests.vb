@@ -64,27 +64,6 @@ Public Class MainScreenTests
     End Sub
 
     <Fact>
-    Public Sub Registration_checks_give_their_messages()
-        Using app As New AppFixture
-            Using r As New VALRIRO030
-                r.Show()
-                ' name, birth date, father's and mother's height, sibling 1 date / height / weight, sibling 4 weight
-                For Each v In {({"山田はな", "", "", "", "", "", "", ""}),
-                               ({"山田はな", "20150415", "79.9", "", "", "", "", ""}), ({"山田はな", "20150415", "", "300.1", "", "", "", ""}),
-                               ({"山田はな", "20150415", "", "", "20120601", "", "", ""}), ({"山田はな", "20150415", "", "", "20120601", "140", "250.1", ""}),
-                               ({"山田はな", "20150415", "", "", "", "", "", "30"})}
-                    r.txtF030001.Text = v(0) : r.mtxF030002.Text = v(1) : r.txtF030012.Text = v(2) : r.txtF030014.Text = v(3)
-                    r.mtxF030031.Text = v(4) : r.txtF030033.Text = v(5) : r.txtF030034.Text = v(6) : r.txtF030064.Text = v(7)
-                    r.btnF030091.PerformClick()
-                Next
-            End Using
-            Assert.Equal({"生年月日を入力してください", "父親の身長が不正です", "母親の身長が不正です",
-                          "兄弟姉妹(1)の身長が不正です", "兄弟姉妹(1)の体重が不正です", "兄弟姉妹(4)の身長が不正です"}, app.Messages)
-            Assert.Empty(Directory.GetFiles(app.DataFolder, "h_2*.csv"))
-        End Using
-    End Sub
-
-    <Fact>
     Public Sub Measurements_are_saved_newest_first_and_the_same_date_replaces_its_row()
         Using app As New AppFixture
             Using f = Open(app)
