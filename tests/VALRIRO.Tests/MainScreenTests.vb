@@ -64,6 +64,29 @@ Public Class MainScreenTests
     End Sub
 
     <Fact>
+    Public Sub Registration_checks_give_their_messages_and_save_nothing()
+        Using app As New AppFixture
+            Using r As New VALRIRO030
+                r.Show()
+                r.btnF030091.PerformClick() ' under Mono the first click after Show only moves the focus
+                r.txtF030001.Text = "山田はな"
+                r.mtxF030002.Text = "20150415"
+                r.txtF030012.Text = "50"
+                r.btnF030091.PerformClick()
+                r.txtF030012.Text = "172"
+                r.mtxF030031.Text = "20120601"
+                r.txtF030033.Text = "140.2"
+                r.txtF030034.Text = "300"
+                r.btnF030091.PerformClick()
+                r.txtF030001.Text = ""
+                r.btnF030091.PerformClick()
+            End Using
+            Assert.Equal({"父親の身長が不正です", "兄弟姉妹(1)の体重が不正です", "氏名を入力してください"}, app.Messages.Skip(app.Messages.Count - 3))
+            Assert.Empty(Directory.GetFiles(app.DataFolder, "h_2*.csv"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Measurements_are_saved_newest_first_and_the_same_date_replaces_its_row()
         Using app As New AppFixture
             Using f = Open(app)
