@@ -96,26 +96,28 @@ Module FAHSM2
         ''' 本人の測定値を年齢（日数 / 365.25）に対して描く。身長(2)、体重(3)、成長率(4)、BMI(10)。
         ''' </summary>
         Public Sub drawUserChart(ByVal path As String)
-            If Not File.Exists(path) Then Exit Sub
-            Dim rows As List(Of String()) = fn_ReadCsvRows(path).Where(Function(f) f.Length > 10).ToList()
-            Dim s As New Series("本人") With {.ChartType = SeriesChartType.Line, .Color = Color.Red, .BorderWidth = 2,
-                                              .MarkerStyle = MarkerStyle.Circle, .MarkerSize = 8}
-            Select Case chartType
-                Case "身長"
-                    addPoints(s, rows, 2)
-                Case "体重"
-                    addPoints(s, rows, 3)
-                Case "BMI"
-                    addPoints(s, rows, 10)
-                Case "成長率"
-                    If drawsGrowthChart_perYear Then
-                        addYearlyRates(s, rows)
-                    Else
-                        ' 先頭の測定には前回がないので、2 件目からの成長率を描く
-                        addPoints(s, rows.Skip(1).ToList(), 4)
-                    End If
-            End Select
-            chart.Series.Add(s)
+            ' 測定値がまだなくても、予測身長は描く
+            If File.Exists(path) Then
+                Dim rows As List(Of String()) = fn_ReadCsvRows(path).Where(Function(f) f.Length > 10).ToList()
+                Dim s As New Series("本人") With {.ChartType = SeriesChartType.Line, .Color = Color.Red, .BorderWidth = 2,
+                                                  .MarkerStyle = MarkerStyle.Circle, .MarkerSize = 8}
+                Select Case chartType
+                    Case "身長"
+                        addPoints(s, rows, 2)
+                    Case "体重"
+                        addPoints(s, rows, 3)
+                    Case "BMI"
+                        addPoints(s, rows, 10)
+                    Case "成長率"
+                        If drawsGrowthChart_perYear Then
+                            addYearlyRates(s, rows)
+                        Else
+                            ' 先頭の測定には前回がないので、2 件目からの成長率を描く
+                            addPoints(s, rows.Skip(1).ToList(), 4)
+                        End If
+                End Select
+                chart.Series.Add(s)
+            End If
 
             If chartType = "身長" AndAlso userFinal > 0 Then
                 Dim f As New Series("予測身長") With {.ChartType = SeriesChartType.Point, .Color = Color.DarkOrange,

@@ -76,7 +76,15 @@ Public Class VALRIRO090
             frm.PrintMode = printMode
             frm.ShowInTaskbar = False
             frm.Show()
-            Dim bmp As New Bitmap(frm.ClientSize.Width, frm.ClientSize.Height)
+            ' PrintMode 1 のページはタイトル（Panel1）・グラフ・フッタ（Panel2）だけで、画像もその大きさにする。
+            ' 除脂肪体重の部分は写さない
+            Dim area As Size = frm.ClientSize
+            If printMode = 1 Then
+                frm.Panel3.Visible = False
+                frm.chtF050012.Visible = False
+                area = New Size(Math.Max(frm.Panel1.Right, frm.chtF050011.Right), frm.Panel2.Bottom)
+            End If
+            Dim bmp As New Bitmap(area.Width, area.Height)
             Using g As Graphics = Graphics.FromImage(bmp)
                 g.Clear(frm.BackColor)
                 sb_F090_DrawControls(frm, g)

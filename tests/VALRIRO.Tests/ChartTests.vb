@@ -77,6 +77,17 @@ Public Class ChartTests
     End Sub
 
     <Fact>
+    Public Sub Height_chart_without_measurements_still_shows_the_predicted_height()
+        Using app As New AppFixture
+            Dim m = MainWithChild(app, "女")
+            m.btnF020081.PerformClick()
+            Assert.Equal(161.0, Pts(gfrmF051.chtF050011, "予測身長")(0)(1))
+            gfrmF051.Close()
+            m.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Growth_chart_shows_rates_between_measurements_or_per_year_of_age()
         Using app As New AppFixture
             Dim m = MainWithChild(app, "女", Rows)

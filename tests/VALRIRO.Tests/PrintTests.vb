@@ -11,17 +11,17 @@ Public Class PrintTests
         End Sub
     End Class
 
-    ' Counts the page's pixels that match a test, on a bitmap copy of the page image.
-    Private Shared Function CountPixels(page As Image, test As Func(Of Color, Boolean)) As Integer
+    ' The page's pixels that match a test (every second row and column), on a bitmap copy of the page image.
+    Private Shared Function Matches(page As Image, test As Func(Of Color, Boolean)) As List(Of Point)
         Using bmp As New Bitmap(page.Width, page.Height)
             Using g = Graphics.FromImage(bmp)
                 g.Clear(Color.White)
                 g.DrawImage(page, 0, 0, page.Width, page.Height)
             End Using
-            Dim n = 0
+            Dim n As New List(Of Point)
             For y = 0 To bmp.Height - 1 Step 2
                 For x = 0 To bmp.Width - 1 Step 2
-                    If test(bmp.GetPixel(x, y)) Then n += 1
+                    If test(bmp.GetPixel(x, y)) Then n.Add(New Point(x, y))
                 Next
             Next
             Return n
@@ -47,8 +47,12 @@ Public Class PrintTests
             Assert.Equal(2, pages.Length)
             Assert.True(pages(0).Image.Width > pages(0).Image.Height)
             ' Page 1 holds the child's heights (red), page 2 the measured lean-body-mass columns (steel blue).
-            Assert.True(CountPixels(pages(0).Image, Function(c) c.R > 200 AndAlso c.G < 60 AndAlso c.B < 60) > 20)
-            Assert.True(CountPixels(pages(1).Image, Function(c) c.ToArgb() = Color.SteelBlue.ToArgb()) > 100)
+            Assert.True(Matches(pages(0).Image, Function(c) c.R > 200 AndAlso c.G < 60 AndAlso c.B < 60).Count > 20)
+            Assert.True(Matches(pages(1).Image, Function(c) c.ToArgb() = Color.SteelBlue.ToArgb()).Count > 100)
+            ' Page 1 (PrintMode 1) has one title bar (0,175,240) at its top, and no lean-body-mass bar below the chart.
+            Dim bars = Matches(pages(0).Image, Function(c) c.R < 20 AndAlso Math.Abs(c.G - 175) < 20 AndAlso c.B > 220)
+            Assert.True(bars.Count > 100)
+            Assert.True(bars.Max(Function(p) p.Y) - bars.Min(Function(p) p.Y) < pages(0).Image.Height \ 10)
             m.Close()
         End Using
     End Sub
