@@ -304,12 +304,14 @@ Partial Friend Class VALRIRO020
                 frmF110.ShowDialog()
 
                 If frmF110.DialogResult = Windows.Forms.DialogResult.Cancel Then
+                    frmF110.Dispose()
                     MessageBox.Show("エクスポート処理を取り消しました。",
                                     "エクスポート中止",
                                     MessageBoxButtons.OK,
                                     MessageBoxIcon.Information)
                     Exit Sub
                 End If
+                frmF110.Dispose()
 
                 Dim stream As System.IO.StreamReader
 

@@ -53,13 +53,25 @@ Public Class ExcelExportTests
     End Sub
 
     <Fact>
-    Public Sub Different_password_entries_keep_VALRIRO110_open()
+    Public Sub Different_password_entries_keep_VALRIRO110_open_and_a_later_export_runs()
         Using app As New AppFixture
             Using f = ExcelImportTests.Main()
                 Dim book = Path.Combine(app.AppData, "out.xlsx")
+                Dim dialog As Form = Nothing
+                Dim mismatch = Password("pw", "px")
                 Assert.Equal("パスワードと確認用のパスワードが一致しません。" & vbCrLf & "同じパスワードを入力してください。" & vbLf & "エクスポート処理を取り消しました。",
-                             Export(app, f, book, Password("pw", "px")))
+                             Export(app, f, book, Sub(d)
+                                                      dialog = d
+                                                      mismatch(d)
+                                                  End Sub))
                 Assert.False(File.Exists(book))
+                ' Under Mono a dropped, undisposed VALRIRO110 that owns the mismatch message box can end the
+                ' process when the two are finalized; once disposed, a collection is harmless.
+                Assert.True(dialog.IsDisposed)
+                dialog = Nothing
+                GC.Collect()
+                GC.WaitForPendingFinalizers()
+                Assert.Equal("エクスポートが完了しました。", Export(app, f, book, Password("pw")))
             End Using
         End Using
     End Sub

@@ -19,7 +19,8 @@ Public Class AppFixture
     Public ReadOnly Dialogs As New Queue(Of Action(Of Form))
 
     Private WithEvents Watch As New Timer With {.Interval = 50}
-    Private ReadOnly Handled As New HashSet(Of Form)
+    ' Weak, so that a form the program drops can still be collected while the fixture lives.
+    Private ReadOnly Handled As New System.Runtime.CompilerServices.ConditionalWeakTable(Of Form, Object)
     Private Shared ReadOnly MsgText As FieldInfo =
         GetType(MessageBox).Assembly.GetType("System.Windows.Forms.MessageBox+MessageBoxForm") _
             .GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
@@ -45,8 +46,9 @@ Public Class AppFixture
 
     Private Sub Watch_Tick(sender As Object, e As EventArgs) Handles Watch.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If Not f.Modal OrElse Handled.Contains(f) OrElse Not f.Visible Then Continue For
-            Handled.Add(f)
+            Dim seen As Object = Nothing
+            If Not f.Modal OrElse Handled.TryGetValue(f, seen) OrElse Not f.Visible Then Continue For
+            Handled.Add(f, Nothing)
             If MsgText IsNot Nothing AndAlso f.GetType() Is MsgText.DeclaringType Then
                 Messages.Add(CStr(MsgText.GetValue(f)))
                 f.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.OK)
