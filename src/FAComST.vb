@@ -653,7 +653,7 @@ Friend Module FAComST
 
             'テキストファイルオープン
             sFILE = cfn_AppPath() & "\DATA\" & sTBLNM & ".dat"
-            Dim sr As New IO.StreamReader(sFILE, Encoding.Default)
+            Using sr As New IO.StreamReader(sFILE, Encoding.Default)
 
             iFNCT = 0
             sWRITE = ""
@@ -782,7 +782,7 @@ Friend Module FAComST
 
             'テキストファイルクローズ
             sr.Close()
-            sr.Dispose()
+            End Using
 
         Catch ex As Exception
             Return -1
@@ -835,7 +835,7 @@ Friend Module FAComST
 
             'テキストファイルオープン
             sFILE = cfn_AppPath() & "\DATA\" & sTBLNM & ".dat"
-            Dim sr As New IO.StreamReader(sFILE, Encoding.Default)
+            Using sr As New IO.StreamReader(sFILE, Encoding.Default)
             ' Lines are split on CRLF. The loop below skips the last piece, which is the empty one
             ' after a final line break, so a last line without a trailing CRLF is not read.
             arecords = Split(sr.ReadToEnd(), vbNewLine) 'レコードを分ける
@@ -919,7 +919,7 @@ Friend Module FAComST
 
             'テキストファイルクローズ
             sr.Close()
-            sr.Dispose()
+            End Using
 
         Catch ex As Exception
             Return -1
@@ -1687,7 +1687,7 @@ ERR_Detected:
 
         cfn_Null_JV = ""
 
-        If CType(oDAT, String) = "0" Then
+        If Not IsDBNull(oDAT) AndAlso CType(oDAT, String) = "0" Then
             cfn_Null_JV = "0"
         ElseIf cfn_IsNull(oDAT) = True Then
             Exit Function

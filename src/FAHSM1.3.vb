@@ -51,11 +51,12 @@ Partial Module FAHSM1
                 .lblF020076.Text = cfn_NullZERO(fn_F020_TaiHen(cfn_NullZERO(arrCsvData(arrCsvData.Count - 1)(3)), arrCsvData(arrCsvData.Count - 1)(0), sKD, 2)).ToString(fn_F020_EDT(1))
             End If
 
-            ' A missing image file raises FileNotFoundException, an IOException. It is ignored
-            ' here, so the remaining alerts still run.
+            ' A missing image file raises FileNotFoundException, an IOException, or from New Bitmap
+            ' an ArgumentException. It is ignored here, so the remaining alerts still run.
             Try
                 If fn_Check_SeiSpa(frmFM) Then
                     .PictureBox1.Visible = True
+                    If .PictureBox1.Image IsNot Nothing Then .PictureBox1.Image.Dispose() : .PictureBox1.Image = Nothing
                     .PictureBox1.Image = System.Drawing.Bitmap.FromFile(System.Environment.CurrentDirectory & "/sc01.png")
                 Else
                     .PictureBox1.Visible = False
@@ -68,6 +69,7 @@ Partial Module FAHSM1
             Try
                 If fn_Check_TaiCurv(frmFM) Then
                     .PictureBox2.Visible = True
+                    If .PictureBox2.Image IsNot Nothing Then .PictureBox2.Image.Dispose() : .PictureBox2.Image = Nothing
                     .PictureBox2.Image = System.Drawing.Bitmap.FromFile(System.Environment.CurrentDirectory & "/sc02.png")
                 Else
                     .PictureBox2.Visible = False
@@ -81,7 +83,8 @@ Partial Module FAHSM1
                 If fn_Check_BodyFatParcentage(frmFM) Then
                     .PictureBox3.Visible = True
                     ' The alert text is drawn onto the loaded image at x 34, with lines at y 14,
-                    ' 33 and 53. The bitmap is not disposed because the picture box keeps it.
+                    ' 33 and 53. The bitmap is not disposed because the picture box keeps it; the
+                    ' one it replaces is.
                     Dim bMp As Bitmap = New Bitmap(System.Environment.CurrentDirectory & "/sc03.png")
                     Dim g As Graphics = Graphics.FromImage(bMp)
                     Dim s1 As String = cfn_GetSINI("BODYFATPARCENTAGE", "ALARTMSG1", "")
@@ -97,6 +100,7 @@ Partial Module FAHSM1
                     myFont2.Dispose()
                     g.Dispose()
 
+                    If .PictureBox3.Image IsNot Nothing Then .PictureBox3.Image.Dispose()
                     .PictureBox3.Image = bMp
 
                 Else
@@ -104,7 +108,7 @@ Partial Module FAHSM1
                 End If
 
             Catch ex As System.IO.IOException
-
+            Catch ex As ArgumentException
             End Try
 
         End With
@@ -190,7 +194,7 @@ Partial Module FAHSM1
 
             ' The _D labels keep three decimals. lblF020005 shows the same value rounded to iEDT
             ' places.
-            .lblF020005_D.Text = cfn_NullZERO(fn_F020_SinHen(cfn_NullZERO(dKH), fn_DateEdit(sKD), sZD, iEDT)).ToString(fn_F020_EDT(3))
+            .lblF020005_D.Text = cfn_NullZERO(fn_F020_SinHen(cfn_NullZERO(dKH), fn_DateEdit(sKD), sZD, 3)).ToString(fn_F020_EDT(3))
             .lblF020005.Text = cfn_NullZERO(.lblF020005_D.Text).ToString(fn_F020_EDT(iEDT))
             .lblF020006_D.Text = cfn_NullZERO(fn_F020_SinSDS(cfn_NullZERO(dKH), fn_DateEdit(sKD), sZD, 3)).ToString(fn_F020_EDT(3))
             .lblF020007_D.Text = cfn_NullZERO(fn_F020_TaiHen(cfn_NullZERO(dKW), fn_DateEdit(sKD), sZD, 3)).ToString(fn_F020_EDT(3))

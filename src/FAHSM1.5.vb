@@ -22,7 +22,7 @@ Partial Module FAHSM1
             With frmFM
                 gsTXEX(0) = ""
                 gsTXEX(0) += arrCsvData_2(0)(0) & ","                     '利用者ID
-                gsTXEX(0) += """" & arrCsvData_2(0)(1) & """" & ","       '記録者
+                gsTXEX(0) += """" & arrCsvData_2(0)(1).Replace("""", """""") & """" & ","       '記録者
                 gsTXEX(0) += fn_DateEdit(arrCsvData_2(0)(2)) & ","        '作成日
                 gsTXEX(0) += """" & arrCsvData_2(0)(3) & """" & ","       '最新作成者
                 gsTXEX(0) += fn_DateEdit(arrCsvData_2(0)(4)) & ","        '最終更新日
@@ -188,6 +188,7 @@ Partial Module FAHSM1
                 End If
             Next
         Catch ex As Exception
+            fn_Check_SeiSpa = False
 
         End Try
 
@@ -346,7 +347,7 @@ Partial Module FAHSM1
                 ' A CHECKCOUNT of 0 checks no rows and leaves the result False.
                 If LastCheckCount = 0 Then Exit For
 
-                If Double.Parse(arrCsvData(n)(2)) < BFP_ALERT Then
+                If cfn_NullZERO(arrCsvData(n)(2)) < BFP_ALERT Then
                     fn_Check_BodyFatParcentage = True
                     Exit For
                 End If

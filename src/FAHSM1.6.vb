@@ -172,7 +172,7 @@ Partial Module FAHSM1
         Try
             Dim strstrFilePath As String = gsDATAFOLDER & "h_ex_height.csv"
 
-            Dim Txtobj As New TextFieldParser(strstrFilePath, Encoding.GetEncoding(932)) With {
+            Using Txtobj As New TextFieldParser(strstrFilePath, Encoding.GetEncoding(932)) With {
             .TextFieldType = FieldType.Delimited,
             .Delimiters = New String() {","},
             .HasFieldsEnclosedInQuotes = False,
@@ -190,7 +190,7 @@ Partial Module FAHSM1
                 tRow_HComp("SPD_ABS") = Math.Abs(dSpd_ME - cfn_NullZERO(tRow_HComp("SPD")))
                 tbl_HCsHeight.Rows.Add(tRow_HComp)
             Loop
-            Txtobj.Close()
+            End Using
 
         Catch ex As Exception
         End Try

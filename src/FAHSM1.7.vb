@@ -103,7 +103,7 @@ Partial Module FAHSM1
                 ' wrapped in double quotes; numbers and dates are not. Adding or moving a field
                 ' shifts every index there.
                 gsTXEX(0) &= sKEYDT & ","                               ' 1:登録更新日時
-                gsTXEX(0) &= """" & .txtF030001.Text & ""","             ' 2:基本メニュー：タイトル
+                gsTXEX(0) &= """" & .txtF030001.Text.Replace("""", """""") & ""","             ' 2:基本メニュー：タイトル
                 gsTXEX(0) &= fn_DateEdit(.mtxF030002.Text) & ","        ' 3:基本メニュー：検診日付
                 gsTXEX(0) &= """" & .cmbF030003.SelectedItem & ""","    ' 4:基本メニュー：検診器具
                 gsTXEX(0) &= fn_DateEdit(.mtxF030004.Text) & ","        ' 5:基本メニュー：検診年月日
@@ -138,6 +138,7 @@ Partial Module FAHSM1
                 'CSV出力
                 If cfn_TXExec("h_" & sDATANM & "", False, ".csv") = -1 Then
                     MessageBox.Show("登録できませんでした。(h_" & sDATANM & ")", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Return "異常終了"
                 End If
 
                 '画面に反映（グローバル退避）のキー項目を設定する
@@ -457,7 +458,7 @@ Partial Module FAHSM1
             'データを格納する配列を定義
             arrCsvData = New ArrayList()
 
-            Dim parser As New Microsoft.VisualBasic.FileIO.TextFieldParser(
+            Using parser As New Microsoft.VisualBasic.FileIO.TextFieldParser(
                                 sPATH, System.Text.Encoding.GetEncoding(932))
             parser.TextFieldType = Microsoft.VisualBasic.FileIO.FieldType.Delimited
             parser.Delimiters = New String() {","}
@@ -468,7 +469,7 @@ Partial Module FAHSM1
                 Dim row As String() = parser.ReadFields()
                 arrCsvData.Add(row)
             End While
-            parser.Close()
+            End Using
         Catch ex As Exception
 
         End Try
@@ -492,7 +493,7 @@ Partial Module FAHSM1
             'データを格納する配列を定義
             arrCsvData_2 = New ArrayList()
 
-            Dim parser As New Microsoft.VisualBasic.FileIO.TextFieldParser(
+            Using parser As New Microsoft.VisualBasic.FileIO.TextFieldParser(
                                 sPATH, System.Text.Encoding.GetEncoding(932))
             parser.TextFieldType = Microsoft.VisualBasic.FileIO.FieldType.Delimited
             parser.Delimiters = New String() {","}
@@ -503,7 +504,7 @@ Partial Module FAHSM1
                 Dim row As String() = parser.ReadFields()
                 arrCsvData_2.Add(row)
             End While
-            parser.Close()
+            End Using
         Catch ex As Exception
 
         End Try
@@ -530,7 +531,7 @@ Partial Module FAHSM1
             'データを格納する配列を定義
             arrCsvData_m_height = New ArrayList()
 
-            Dim parser As New Microsoft.VisualBasic.FileIO.TextFieldParser(
+            Using parser As New Microsoft.VisualBasic.FileIO.TextFieldParser(
                                 sPATH, System.Text.Encoding.GetEncoding(932))
             parser.TextFieldType = Microsoft.VisualBasic.FileIO.FieldType.Delimited
             parser.Delimiters = New String() {","}
@@ -541,7 +542,7 @@ Partial Module FAHSM1
                 Dim row As String() = parser.ReadFields()
                 arrCsvData_m_height.Add(row)
             End While
-            parser.Close()
+            End Using
         Catch ex As Exception
 
         End Try
@@ -569,7 +570,7 @@ Partial Module FAHSM1
             'データを格納する配列を定義
             arrCsvData_m_weight = New ArrayList()
 
-            Dim parser As New Microsoft.VisualBasic.FileIO.TextFieldParser(
+            Using parser As New Microsoft.VisualBasic.FileIO.TextFieldParser(
                                 sPATH, System.Text.Encoding.GetEncoding(932))
             parser.TextFieldType = Microsoft.VisualBasic.FileIO.FieldType.Delimited
             parser.Delimiters = New String() {","}
@@ -580,7 +581,7 @@ Partial Module FAHSM1
                 Dim row As String() = parser.ReadFields()
                 arrCsvData_m_weight.Add(row)
             End While
-            parser.Close()
+            End Using
         Catch ex As Exception
 
         End Try
@@ -607,7 +608,7 @@ Partial Module FAHSM1
             'データを格納する配列を定義
             arrCsvData_m_speed = New ArrayList()
 
-            Dim parser As New Microsoft.VisualBasic.FileIO.TextFieldParser(
+            Using parser As New Microsoft.VisualBasic.FileIO.TextFieldParser(
                                 sPATH, System.Text.Encoding.GetEncoding(932))
             parser.TextFieldType = Microsoft.VisualBasic.FileIO.FieldType.Delimited
             parser.Delimiters = New String() {","}
@@ -618,7 +619,7 @@ Partial Module FAHSM1
                 Dim row As String() = parser.ReadFields()
                 arrCsvData_m_speed.Add(row)
             End While
-            parser.Close()
+            End Using
         Catch ex As Exception
 
         End Try
@@ -645,7 +646,7 @@ Partial Module FAHSM1
             'データを格納する配列を定義
             arrCsvData_m_BMI = New ArrayList()
 
-            Dim parser As New Microsoft.VisualBasic.FileIO.TextFieldParser(
+            Using parser As New Microsoft.VisualBasic.FileIO.TextFieldParser(
                                 sPATH, System.Text.Encoding.GetEncoding(932))
             parser.TextFieldType = Microsoft.VisualBasic.FileIO.FieldType.Delimited
             parser.Delimiters = New String() {","}
@@ -656,7 +657,7 @@ Partial Module FAHSM1
                 Dim row As String() = parser.ReadFields()
                 arrCsvData_m_BMI.Add(row)
             End While
-            parser.Close()
+            End Using
         Catch ex As Exception
 
         End Try

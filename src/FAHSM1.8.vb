@@ -36,7 +36,7 @@ Partial Module FAHSM1
 
             ' Code page 932 is Shift_JIS. A file saved in another encoding still reads, but its
             ' Japanese text comes out garbled.
-            Dim MyReader As New Microsoft.VisualBasic.FileIO.
+            Using MyReader As New Microsoft.VisualBasic.FileIO.
                         TextFieldParser(strida, System.Text.Encoding.GetEncoding(932))
 
             MyReader.TextFieldType = FileIO.FieldType.Delimited
@@ -54,7 +54,7 @@ Partial Module FAHSM1
                 arrCsvData_m_height.Add(CSVFields)
             Loop
 
-            MyReader.Close()
+            End Using
 
         Catch ex As Exception
             sb_arrCsvData_m_height()
@@ -76,7 +76,7 @@ Partial Module FAHSM1
             '配列の初期化
             arrCsvData_m_weight = New ArrayList
 
-            Dim MyReader As New Microsoft.VisualBasic.FileIO.
+            Using MyReader As New Microsoft.VisualBasic.FileIO.
                         TextFieldParser(strida, System.Text.Encoding.GetEncoding(932))
 
             MyReader.TextFieldType = FileIO.FieldType.Delimited
@@ -92,7 +92,7 @@ Partial Module FAHSM1
                 arrCsvData_m_weight.Add(CSVFields)
             Loop
 
-            MyReader.Close()
+            End Using
 
         Catch ex As Exception
             sb_arrCsvData_m_weight()
@@ -114,7 +114,7 @@ Partial Module FAHSM1
             '配列の初期化
             arrCsvData_m_speed = New ArrayList
 
-            Dim MyReader As New Microsoft.VisualBasic.FileIO.
+            Using MyReader As New Microsoft.VisualBasic.FileIO.
                         TextFieldParser(strida, System.Text.Encoding.GetEncoding(932))
 
             MyReader.TextFieldType = FileIO.FieldType.Delimited
@@ -130,7 +130,7 @@ Partial Module FAHSM1
                 arrCsvData_m_speed.Add(CSVFields)
             Loop
 
-            MyReader.Close()
+            End Using
 
         Catch ex As Exception
             sb_arrCsvData_m_speed()
@@ -152,7 +152,7 @@ Partial Module FAHSM1
             '配列の初期化
             arrCsvData_m_BMI = New ArrayList
 
-            Dim MyReader As New Microsoft.VisualBasic.FileIO.
+            Using MyReader As New Microsoft.VisualBasic.FileIO.
                         TextFieldParser(strida, System.Text.Encoding.GetEncoding(932))
 
             MyReader.TextFieldType = FileIO.FieldType.Delimited
@@ -168,7 +168,7 @@ Partial Module FAHSM1
                 arrCsvData_m_BMI.Add(CSVFields)
             Loop
 
-            MyReader.Close()
+            End Using
 
         Catch ex As Exception
             sb_arrCsvData_m_BMI()

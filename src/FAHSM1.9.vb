@@ -186,7 +186,7 @@ Partial Module FAHSM1
             ' (name, birth, sex, menarche) are read back by position in fn_imp_ImpDataSet and
             ' sb_F102_GridDisp, so the order must not change.
             gsTXEX(0) &= dtnow & ","                                                                                    '1. 日付               [0]
-            gsTXEX(0) &= """" & frm3.txtF030001.Text.ToString & ""","                                                   '1. 名前                [1]
+            gsTXEX(0) &= """" & frm3.txtF030001.Text.ToString.Replace("""", """""") & ""","                                                   '1. 名前                [1]
             gsTXEX(0) &= fn_DateEdit(frm3.mtxF030002.Text) & ","                                                        '1. 生年月日           [2]
             gsTXEX(0) &= """" & frm3.cmbF030003.SelectedItem & ""","                                                    '1. 性別                [3]
             gsTXEX(0) &= fn_DateEdit(frm3.mtxF030004.Text) & ","                                                        '1. 月経開始時期   [4]

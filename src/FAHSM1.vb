@@ -182,7 +182,7 @@ Partial Module FAHSM1
                                 Next
                             End If
                         Catch ex As Exception
-
+                            MessageBox.Show(ex.Message, "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         End Try
                         End
 
@@ -433,7 +433,7 @@ Partial Module FAHSM1
             End If
 
         Catch ex As Exception
-
+            Return "登録できませんでした。(" & ex.Message & ")"
         End Try
 
         gsTXEX = Nothing
@@ -441,10 +441,10 @@ Partial Module FAHSM1
         gsTXEX(0) = "UserID,Pass,Name"
 
         ReDim Preserve gsTXEX(1)
-        gsTXEX(1) = """" & frmFM.txtF000001.Text & """,""" & frmFM.txtF000002.Text & """,""" & frmFM.txtF000003.Text & """"
+        gsTXEX(1) = """" & frmFM.txtF000001.Text.Replace("""", """""") & """,""" & frmFM.txtF000002.Text.Replace("""", """""") & """,""" & frmFM.txtF000003.Text.Replace("""", """""") & """"
 
         If cfn_TXExec("SYSINI", False, ".csv") = -1 Then
-            MessageBox.Show("登録できませんでした。(SYSINI)", "エラー", Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Error)
+            Return "登録できませんでした。(SYSINI)"
         End If
 
         Try
@@ -466,7 +466,7 @@ Partial Module FAHSM1
     '-------------------------------------------------------------------------------
     Function fn_F010_DATA(ByVal frmFM As VALRIRO010) As String
         '①名前
-        If frmFM.txtF010001.Text <> fn_GET_SYSINI(0) Or frmFM.txtF010002.Text <> fn_GET_SYSINI(1) Then
+        If fn_GET_SYSINI(0) = "" Or frmFM.txtF010001.Text <> fn_GET_SYSINI(0) Or frmFM.txtF010002.Text <> fn_GET_SYSINI(1) Then
             frmFM.txtF010001.Focus()
             Return "ユーザーｉｄ又はパスワードが不正です"
         End If

@@ -68,7 +68,7 @@ Module FAHSM3
         Public Property Key() As Byte()
         Public Property IV() As Byte()
 
-        Public Sub New(Optional ByVal password As String = "PASSWORD", Optional salt As String = "over8byte")
+        Public Sub New(ByVal password As String, salt As String)
             Me.algorithm = New System.Security.Cryptography.TripleDESCryptoServiceProvider()
 
             Me.SetPassword(password, salt)

@@ -75,7 +75,7 @@ Public Class VALRIRO012
             Dim backpath As String = String.Empty
             Dim outpass As String = txtF012002.Text
 
-            Dim reg As New System.Text.RegularExpressions.Regex("[\w\d]{8,}")
+            Dim reg As New System.Text.RegularExpressions.Regex("^[0-9A-Za-z]{8,}$")
 
             If Not reg.IsMatch(outpass) Then
                 Throw New Exception("パスワードは英数8文字以上で設定して下さい")
@@ -99,7 +99,7 @@ Public Class VALRIRO012
             If Not System.IO.Directory.Exists(backupSource) Then
                 Throw New ApplicationException("データが存在しません")
             End If
-            Dim filePath = showSaveFileDialog(backpath, $"VALRIRO({Date.Now:yyyy-MM-dd hhmmss}).bak")
+            Dim filePath = showSaveFileDialog(backpath, $"VALRIRO({Date.Now:yyyy-MM-dd HHmmss}).bak")
 
             If Not IsNothing(filePath) Then
 

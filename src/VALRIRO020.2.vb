@@ -465,22 +465,27 @@ Partial Friend Class VALRIRO020
         If e.Row = 0 And e.Column = 1 Then
             Dim brush As New SolidBrush(Color.FromArgb(255, 222, 235, 247))
             e.Graphics.FillRectangle(brush, e.CellBounds)
+            brush.Dispose()
         End If
         If e.Row = 0 And e.Column = 2 Then
             Dim brush As New SolidBrush(Color.FromArgb(255, 255, 231, 214))
             e.Graphics.FillRectangle(brush, e.CellBounds)
+            brush.Dispose()
         End If
         If e.Row = 0 And e.Column = 3 Then
             Dim brush As New SolidBrush(Color.FromArgb(255, 154, 205, 50))
             e.Graphics.FillRectangle(brush, e.CellBounds)
+            brush.Dispose()
         End If
         If e.Row = 0 And e.Column = 4 Then
             Dim brush As New SolidBrush(Color.FromArgb(255, 255, 255, 189))
             e.Graphics.FillRectangle(brush, e.CellBounds)
+            brush.Dispose()
         End If
         If e.Row = 0 And e.Column = 5 Then
             Dim brush As New SolidBrush(Color.FromArgb(255, 181, 199, 231))
             e.Graphics.FillRectangle(brush, e.CellBounds)
+            brush.Dispose()
         End If
     End Sub
 
@@ -491,6 +496,7 @@ Partial Friend Class VALRIRO020
         If e.Column = 0 Then
             Dim brush As New SolidBrush(Color.FromArgb(255, 255, 231, 214))
             e.Graphics.FillRectangle(brush, e.CellBounds)
+            brush.Dispose()
         End If
     End Sub
 

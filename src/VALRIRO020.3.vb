@@ -29,9 +29,8 @@ Partial Friend Class VALRIRO020
                 Dim filePath As String = dlgOpenFile.FileName
                 Dim fileExtension As String = System.IO.Path.GetExtension(filePath)
 
-                ' The comparison is case-sensitive, so ".XLSX" is rejected even though the dialog
-                ' filter shows it.
-                If fileExtension <> ".xlsx" Then
+                ' The comparison ignores case, as the dialog filter does.
+                If fileExtension.ToLower() <> ".xlsx" Then
                     MessageBox.Show("ファイルの拡張子が不正です。",
                                     "エラー",
                                     MessageBoxButtons.OK,
@@ -271,7 +270,7 @@ Partial Friend Class VALRIRO020
                 Dim FilePathName As String = SaveFileDialogF020.FileName
                 Dim FileExtension As String = System.IO.Path.GetExtension(FilePathName)
 
-                If FileExtension <> ".xlsx" Then
+                If FileExtension.ToLower() <> ".xlsx" Then
                     MessageBox.Show("ファイルの拡張子が不正です。",
                                     "エラー",
                                     MessageBoxButtons.OK,
@@ -356,6 +355,7 @@ Partial Friend Class VALRIRO020
         Catch ex As Exception
             VALRIROComMsg.fn_ShowSysErrMsg("B999", "エクスポート")
         Finally
+            gfrmF040.Dispose()
             'ロールバック
             gfrmF020.lblKEYDT.Text = strKEYDT
         End Try

@@ -377,7 +377,7 @@ Partial Class VALRIRO030
         Me.txtF030064.Anchor = System.Windows.Forms.AnchorStyles.Left
         Me.txtF030064.Font = New System.Drawing.Font("ＭＳ ゴシック", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.txtF030064.Location = New System.Drawing.Point(524, 91)
-        Me.txtF030064.MaxLength = 54
+        Me.txtF030064.MaxLength = 5
         Me.txtF030064.Name = "txtF030064"
         Me.txtF030064.Size = New System.Drawing.Size(48, 23)
         Me.txtF030064.TabIndex = 54

@@ -268,6 +268,7 @@ Public Class VALRIRO030
         If e.Column = 0 Then
             bb = New System.Drawing.SolidBrush(System.Drawing.Color.FromArgb(255, 255, 231, 214)) 'A系統color #FFE7D6
             e.Graphics.FillRectangle(bb, e.CellBounds)
+            bb.Dispose()
         End If
     End Sub
 

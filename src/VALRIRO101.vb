@@ -219,7 +219,7 @@ Public Class VALRIRO101
                                     ' h_2*.csv search pattern, so a later name search can find it.
                                     baseSrt.BaseDate = Now.ToString("yyyyMMddHHmmss")
                                     actF020.lblKEYDT.Text = baseSrt.BaseDate
-                                    baseSrt.BaseName = My.Forms.VALRIRO102.uname
+                                    baseSrt.BaseName = FAHSM1.gfrmF102.uname
 
                                     '-----------------------------------------------------------------------
                                     '   基本情報インポート

@@ -4,9 +4,7 @@
 ''' (Button1, which sb_F102_Disp clicks when there is no record) returns Yes, 取消 returns Cancel.
 ''' </summary>
 Public Class VALRIRO102
-    ' Shared: VALRIRO101 sets it through gfrmF102 and reads it back through My.Forms.VALRIRO102,
-    ' which must give the same name.
-    Public Shared uname As String
+    Public uname As String
     Public udate As String
 
     Private Sub VALRIRO102_Load(sender As Object, e As EventArgs) Handles MyBase.Load

@@ -162,13 +162,16 @@ Public Class MainScreenTests
                 app.Dialogs.Enqueue(Sub(frm)
                                         Dim r = CType(frm, VALRIRO030)
                                         Assert.Equal({"測定対象者の【修正】", "山田はな", "20150415", "158.5"}, {r.lblF030TIT.Text, r.txtF030001.Text, r.mtxF030002.Text, r.txtF030014.Text})
+                                        r.txtF030001.Text = "山田""はな"""
                                         r.txtF030014.Text = "160"
                                         r.btnF030091.PerformClick()
                                     End Sub)
                 f.btnF020097.PerformClick()
                 Assert.Equal({"160.0", "159.5"}, {f.lblF020D14.Text, f.lblF020071.Text})
                 Dim saved = File.ReadAllText(app.Data("h_20260105100000.csv"), SJIS)
-                Assert.StartsWith("2026/01/05 10:00:00,""山田はな"",2015/04/15", saved)
+                Assert.StartsWith("2026/01/05 10:00:00,""山田""""はな"""""",2015/04/15", saved)
+                sb_F020_Disp(f, True)
+                Assert.Equal("山田""はな""", f.lblF020D01.Text)
                 app.Dialogs.Enqueue(Sub(frm) CType(frm, VALRIRO030).btnF030099.PerformClick())
                 f.btnF020097.PerformClick()
                 Assert.Equal(saved, File.ReadAllText(app.Data("h_20260105100000.csv"), SJIS))
@@ -209,6 +212,15 @@ Public Class MainScreenTests
                 Assert.NotEqual(sc03.GetPixel(0, 0), sc03.GetPixel(40, 22))
                 Assert.NotNull(f.PictureBox1.Image)
                 Assert.NotNull(f.PictureBox2.Image)
+                ' Without sc03.png the other two alerts still show and the save goes on.
+                Dim art = Path.Combine(Environment.CurrentDirectory, "sc03.png")
+                File.Move(art, art & ".away")
+                Try
+                    Measure(f, "20261002", "144.8", "35.5")
+                    Assert.True(f.PictureBox1.Visible And f.PictureBox2.Visible)
+                Finally
+                    File.Move(art & ".away", art)
+                End Try
             End Using
         End Using
     End Sub
@@ -316,6 +328,10 @@ Public Class MainScreenTests
                 Assert.False(fn_Check_TaiCurv(f))
                 Measure(f, "20261001", "143.2", "35.5")
                 Assert.True(fn_Check_TaiCurv(f))
+                ' A row whose date can't be read ends the growth-spurt check without an alert.
+                Spurt(f, "144.5", "10")
+                File.WriteAllLines(app.Data("i_20260105100000.csv"), ILines(app).Select(Function(l) l.Replace("2026/06/15", "2026/06/31")))
+                Assert.False(fn_Check_SeiSpa(f))
             End Using
         End Using
     End Sub

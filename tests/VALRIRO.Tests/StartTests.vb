@@ -44,8 +44,18 @@ Public Class StartTests
                 Assert.Equal("ユーザーｉｄ又はパスワードが不正です", fn_F010_DATA(f))
                 f.txtF010002.Text = "pass1"
                 Assert.Equal("", fn_F010_DATA(f))
+                ' A settings file without its value row matches no one, empty entries included.
+                File.WriteAllLines(app.Data("SYSINI.csv"), {"UserID,Pass,Name"})
+                f.txtF010001.Text = ""
+                f.txtF010002.Text = ""
+                Assert.Equal("ユーザーｉｄ又はパスワードが不正です", fn_F010_DATA(f))
             End Using
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub A_database_null_converts_to_empty_text()
+        Assert.Equal({"", "0"}, {cfn_Null_JV(DBNull.Value), cfn_Null_JV(0)})
     End Sub
 
     <Fact>
