@@ -57,6 +57,8 @@ Module FAHSM3
                     Throw New System.IO.IOException("Entry is outside the destination directory: " & entry.FullName)
                 End If
 
+                If entry.Name = "" Then Continue For
+                System.IO.Directory.CreateDirectory(System.IO.Path.GetDirectoryName(newFileName))
                 'エントリを展開する 
                 entry.ExtractToFile(newFileName)
             Next
