@@ -466,7 +466,8 @@ Partial Module FAHSM1
     '-------------------------------------------------------------------------------
     Function fn_F010_DATA(ByVal frmFM As VALRIRO010) As String
         '①名前
-        If fn_GET_SYSINI(0) = "" Or frmFM.txtF010001.Text <> fn_GET_SYSINI(0) Or frmFM.txtF010002.Text <> fn_GET_SYSINI(1) Then
+        Dim sID As String = fn_GET_SYSINI(0)
+        If sID = "" Or frmFM.txtF010001.Text <> sID Or frmFM.txtF010002.Text <> fn_GET_SYSINI(1) Then
             frmFM.txtF010001.Focus()
             Return "ユーザーｉｄ又はパスワードが不正です"
         End If
