@@ -101,8 +101,7 @@ Friend Module FAComST
     Public gsFORM_DEBUG As String 'パラメータ（"DEBUG"=デバッグモード）
 
     ''' <summary>
-    ''' Starts with a backslash, so cfn_TXExec writes to this folder at the root of the current
-    ''' drive, not next to the executable.
+    ''' Relative part only: Sub Main puts gsAPP_DATA (%APPDATA%) in front of it at start-up.
     ''' </summary>
     Public gsDATAFOLDER As String = "\FAHSDATA\" 'データフォルダー
 
@@ -137,7 +136,6 @@ Friend Module FAComST
         '戻値  "ERR" ERROR
         '      "OK"
 
-        Dim oBuf As StringBuilder = Nothing
         Dim oCulture As Globalization.CultureInfo = Nothing
 
         ' Both operands of And are evaluated, so the process list is read even with
@@ -174,7 +172,6 @@ Friend Module FAComST
             End If
 
             '環境変数取得
-            oBuf = New StringBuilder(255)
             gsLOGON_SERVER = System.Environment.GetEnvironmentVariable("LOGONSERVER")
             gsSYSTEM_DRIVE = System.Environment.GetEnvironmentVariable("SYSTEMDRIVE")
             gsUSER_PROFILE = System.Environment.GetEnvironmentVariable("USERPROFILE")
@@ -286,7 +283,6 @@ Friend Module FAComST
         Dim iLEN As UInteger
         Dim iRET As Long
         Dim sRET As String
-        Dim i_POS As Integer
 
         Const cSIZE As Integer = 2048
 
@@ -317,7 +313,6 @@ Friend Module FAComST
         Dim iLEN As UInteger
         Dim iRET As Long
         Dim sRET As String
-        Dim i_POS As Integer
 
         Const cSIZE As Integer = 2048
 
@@ -345,7 +340,6 @@ Friend Module FAComST
         Dim iLEN As UInteger
         Dim iRET As Long
         Dim sRET As String
-        Dim i_POS As Integer
 
         Const cSIZE As Integer = 2048
 
@@ -374,7 +368,6 @@ Friend Module FAComST
         Dim iLEN As UInteger
         Dim iRET As Long
         Dim sRET As String
-        Dim i_POS As Integer
 
         Dim sTMP As String
 
@@ -606,8 +599,7 @@ Friend Module FAComST
     ''' </summary>
     Public Function cfn_MessageBox(ByVal sMSG As String) As String
         'MessageBox 表示
-        Dim nRET As Integer
-        nRET = MessageBox.Show(sMSG, cfn_AppEXEName() & " / DRComST", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        MessageBox.Show(sMSG, cfn_AppEXEName() & " / DRComST", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Return "OK"
     End Function
 
@@ -939,7 +931,6 @@ Friend Module FAComST
 
         Dim sCNMS() As String
         Dim fldPos As Integer '文字列
-        Dim iPOS As Integer
 
         Try
 
@@ -978,7 +969,6 @@ Friend Module FAComST
 
         Dim sCNMS() As String
         Dim sTD() As String  '読込レコード項目分割用配列、最大要素数(OPEN時)！
-        Dim fldPos As Integer '文字列
         Dim iPOS As Integer
         Dim sWRITE As String
 
@@ -1073,7 +1063,6 @@ Friend Module FAComST
     Public Function cfn_TXExec(ByVal sTBLNM As String, Optional ByVal bAdd As Boolean = False, Optional ByVal sSIK As String = ".csv") As Integer
         '機能  外部データ書き出し(テキスト) CSV:(デフォルト)
 
-        Dim sREC As String
         Dim sFILE As String
         Dim sTRPH As String
         Dim iCNT As Integer
@@ -1085,7 +1074,7 @@ Friend Module FAComST
             Else
                 ' Without bAdd, the lines go first to a file named like <name>yyyyMMddHHmmss.tmp,
                 ' so the old file is replaced only after writing has succeeded.
-                sTRPH = sFILE.Replace(sSIK, Now.ToString(("yyyyMMddHHmmss")) & ".tmp") 'フルパス
+                sTRPH = sFILE.Replace(sSIK, Now.ToString("yyyyMMddHHmmss") & ".tmp") 'フルパス
             End If
 
 
@@ -1143,7 +1132,6 @@ Friend Module FAComST
 
         Dim oVAL As Object
         Dim sCHK As String
-        Dim iPOS As Integer
 
         Dim iCNT As Integer
 
@@ -1225,7 +1213,6 @@ Friend Module FAComST
 
         Dim sREC As String
         Dim sSTA As String
-        Dim iCNT As Integer
         Dim nSQC As Integer
 
         cfn_GetSQL = ""
@@ -1813,7 +1800,6 @@ ERR_Detected:
         Dim sCrLf As String
         Dim sChkCrLf As String
         Dim sCNTARY() As String
-        Dim iPOS As Integer
         Dim i As Integer
         Dim j As Integer
 
@@ -1871,7 +1857,6 @@ ERR_Detected:
         '      -1：元数値   0：四捨五入   1：切上げ
         '書式  (iFmt1 = 総桁数)(iFmt2 = 小数桁数)
 
-        Dim sFMT As String
         Dim sNUM As String
         Dim sSGN As String
         Dim sTRG As String
@@ -1985,7 +1970,6 @@ NCUT_EDIT:
         '機能  指定小数点以下桁位置での丸めを行う
         '　書式　vNum 数値  iFmt -10～7  iFLG -1:元数値 0:四捨五入 1:切上げ
 
-        Dim sFMT As String
         Dim sNUM As String
         Dim sSGN As String
         Dim iDGT As Integer

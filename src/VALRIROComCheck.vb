@@ -460,13 +460,6 @@ Public Class VALRIROComCheck
                                            ByRef ErrMsg As String,
                                            ByRef strVersion As String) As Boolean
 
-        Dim inpDateFrom As DateTime = DateTime.Parse("1900/1/1")
-        Dim inpDateTo As DateTime = DateTime.Parse("9999/12/31")
-        Dim MyDate As DateTime
-
-        '測定年月日の変換可否
-        Dim IsParsable As Boolean = DateTime.TryParse(InpDate, MyDate)
-
         ' A body-fat value without date, height and weight is rejected. When all four are empty
         ' the check passes and no output is written.
         If InpDate = "" And inpHeight = "" And inpWeight = "" Then
