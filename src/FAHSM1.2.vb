@@ -287,7 +287,7 @@ Partial Module FAHSM1
         Dim dtBTH As Date = CDate(sBTH)
         Dim dtLST As Date = CDate(RTrim(sLST))
 
-        fn_AGE = DateDiff(DateInterval.Year, CDate(sBTH), CDate(RTrim(sLST)))
+        fn_AGE = DateDiff(DateInterval.Year, dtBTH, dtLST)
 
         If dtLST.Month < dtBTH.Month _
             OrElse dtLST.Month = dtBTH.Month AndAlso dtLST.Day < dtBTH.Day Then

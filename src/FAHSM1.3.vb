@@ -301,9 +301,9 @@ Partial Module FAHSM1
     End Function
 
     ''' <summary>
-    ''' dKH here is a weight, taken against the weight reference values.
+    ''' dKW is a weight, taken against the weight reference values.
     ''' </summary>
-    Public Function fn_F020_TaiHen(ByVal dKH As Double,
+    Public Function fn_F020_TaiHen(ByVal dKW As Double,
                                      ByVal sKD As String,
                                      ByVal sBD As String,
                                      ByVal iEDT As Integer) As Double
@@ -315,7 +315,7 @@ Partial Module FAHSM1
 
         Call fn_GET_WeightInf(sBD, sKD, iNNN, dZH, dSDL)
 
-        fn_F020_TaiHen = cfn_NRound(((10 * (dKH - dZH) / dSDL) + 50), iEDT, 0)
+        fn_F020_TaiHen = cfn_NRound(((10 * (dKW - dZH) / dSDL) + 50), iEDT, 0)
 
     End Function
 

@@ -170,9 +170,9 @@ Partial Module FAHSM1
         ' The file is read as code page 932 without quote handling. A row that fails to parse
         ' stops the load, and rows already added are kept.
         Try
-            Dim strstrFilePath As String = gsDATAFOLDER & "h_ex_height.csv"
+            Dim strFilePath As String = gsDATAFOLDER & "h_ex_height.csv"
 
-            Using Txtobj As New TextFieldParser(strstrFilePath, Encoding.GetEncoding(932)) With {
+            Using Txtobj As New TextFieldParser(strFilePath, Encoding.GetEncoding(932)) With {
             .TextFieldType = FieldType.Delimited,
             .Delimiters = New String() {","},
             .HasFieldsEnclosedInQuotes = False,

@@ -19,8 +19,8 @@ Partial Module FAHSM1
             'CSVファイルから、データを取得し配列に格納
             Call sb_arrCsvData(gsDATAFOLDER & "h_" & .lblKEYDT.Text & ".csv")
             ' Reads row 0 only and expects the 30-field layout written by fn_F030_DATA, shifted by
-            ' one: output field n is index n-1 here. Indices 9 to 11 (BMI) are not shown because
-            ' saving recomputes them.
+            ' one: output field n is index n-1 here. Indices 9 to 11 (predicted heights) are not shown
+            ' because saving recomputes them.
             .txtF030001.Text = RTrim(arrCsvData(0)(1))
             .mtxF030002.Text = RTrim(arrCsvData(0)(2))
             .cmbF030003.SelectedItem = Trim(arrCsvData(0)(3))
@@ -111,7 +111,7 @@ Partial Module FAHSM1
                 gsTXEX(0) &= cfn_NullZERO(.txtF030012.Text) & ","       ' 7:身長：
                 gsTXEX(0) &= fn_DateEdit(.mtxF030013.Text) & ","        ' 8:体重：日付
                 gsTXEX(0) &= cfn_NullZERO(.txtF030014.Text) & ","       ' 9:体重：
-                ' Fields 10 to 12 are always recomputed from the device, height and weight on the
+                ' Fields 10 to 12 are always recomputed from the sex and the parents' heights on the
                 ' form, whatever the loaded file held.
                 gsTXEX(0) &= fn_YosoSin(.cmbF030003.SelectedItem, cfn_NullZERO(.txtF030012.Text), cfn_NullZERO(.txtF030014.Text), "") & ","            '10:ＢＭＩ
                 gsTXEX(0) &= fn_YosoSin(.cmbF030003.SelectedItem, cfn_NullZERO(.txtF030012.Text), cfn_NullZERO(.txtF030014.Text), "MAX") & ","        '11:ＢＭＩ(MAX)
@@ -136,7 +136,7 @@ Partial Module FAHSM1
                 gsTXEX(0) &= cfn_NullZERO(.lblF030102.Text)             '30:備考欄(4行目)
 
                 'CSV出力
-                If cfn_TXExec("h_" & sDATANM & "", False, ".csv") = -1 Then
+                If cfn_TXExec("h_" & sDATANM, False, ".csv") = -1 Then
                     MessageBox.Show("登録できませんでした。(h_" & sDATANM & ")", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Return "異常終了"
                 End If
@@ -186,7 +186,6 @@ Partial Module FAHSM1
     '--------------------------------------------------------------------------
     Public Sub sb_F040_Disp(ByVal frmFM As VALRIRO040)
 
-        Dim sFileNM As String
 
         Dim i As Integer
 
@@ -235,7 +234,6 @@ Partial Module FAHSM1
         Dim iCol As Integer
 
 
-        Dim sTitle As String
         Dim sKenbiDt As String
 
       With frmFM

@@ -29,7 +29,7 @@ Partial Module FAHSM1
     Public Sub sb_arrCsvData_m_mheight()
 
         Try
-            Dim strida As String = FAComST.gsDATAFOLDER & "m_mheight.csv"
+            Dim sPATH As String = FAComST.gsDATAFOLDER & "m_mheight.csv"
 
             '配列の初期化
             arrCsvData_m_height = New ArrayList
@@ -37,7 +37,7 @@ Partial Module FAHSM1
             ' Code page 932 is Shift_JIS. A file saved in another encoding still reads, but its
             ' Japanese text comes out garbled.
             Using MyReader As New Microsoft.VisualBasic.FileIO.
-                        TextFieldParser(strida, System.Text.Encoding.GetEncoding(932))
+                        TextFieldParser(sPATH, System.Text.Encoding.GetEncoding(932))
 
             MyReader.TextFieldType = FileIO.FieldType.Delimited
             MyReader.Delimiters = New String() {","}
@@ -71,13 +71,13 @@ Partial Module FAHSM1
     Public Sub sb_arrCsvData_m_mweight()
 
         Try
-            Dim strida As String = FAComST.gsDATAFOLDER & "m_mweight.csv"
+            Dim sPATH As String = FAComST.gsDATAFOLDER & "m_mweight.csv"
 
             '配列の初期化
             arrCsvData_m_weight = New ArrayList
 
             Using MyReader As New Microsoft.VisualBasic.FileIO.
-                        TextFieldParser(strida, System.Text.Encoding.GetEncoding(932))
+                        TextFieldParser(sPATH, System.Text.Encoding.GetEncoding(932))
 
             MyReader.TextFieldType = FileIO.FieldType.Delimited
             MyReader.Delimiters = New String() {","}
@@ -109,13 +109,13 @@ Partial Module FAHSM1
     Public Sub sb_arrCsvData_m_mspeed()
 
         Try
-            Dim strida As String = FAComST.gsDATAFOLDER & "m_mspeed.csv"
+            Dim sPATH As String = FAComST.gsDATAFOLDER & "m_mspeed.csv"
 
             '配列の初期化
             arrCsvData_m_speed = New ArrayList
 
             Using MyReader As New Microsoft.VisualBasic.FileIO.
-                        TextFieldParser(strida, System.Text.Encoding.GetEncoding(932))
+                        TextFieldParser(sPATH, System.Text.Encoding.GetEncoding(932))
 
             MyReader.TextFieldType = FileIO.FieldType.Delimited
             MyReader.Delimiters = New String() {","}
@@ -147,13 +147,13 @@ Partial Module FAHSM1
     Public Sub sb_arrCsvData_m_mBMI()
 
         Try
-            Dim strida As String = FAComST.gsDATAFOLDER & "m_mBMI.csv"
+            Dim sPATH As String = FAComST.gsDATAFOLDER & "m_mBMI.csv"
 
             '配列の初期化
             arrCsvData_m_BMI = New ArrayList
 
             Using MyReader As New Microsoft.VisualBasic.FileIO.
-                        TextFieldParser(strida, System.Text.Encoding.GetEncoding(932))
+                        TextFieldParser(sPATH, System.Text.Encoding.GetEncoding(932))
 
             MyReader.TextFieldType = FileIO.FieldType.Delimited
             MyReader.Delimiters = New String() {","}
@@ -621,7 +621,6 @@ Partial Module FAHSM1
     ''-------------------------------------------------
     Public Function fn_imp_ImpRecodCheck(ByVal sheet As Excel.Worksheet, ByRef N_DATA As System.Collections.Generic.List(Of I_ImpData)) As String
 
-        Dim setDateLst As System.Collections.Generic.List(Of I_ImpData) = New System.Collections.Generic.List(Of I_ImpData)
         Dim setDate As I_ImpData
 
         Dim strTestDate As String = Nothing

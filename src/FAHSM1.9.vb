@@ -128,7 +128,7 @@ Partial Module FAHSM1
     '****************************************************************************
     Public Function fn_imp_BaseDataSet(ByVal setdate As String, ByVal frmFM As VALRIRO030, ByVal base As BASE) As Integer
 
-        Dim sTxpath As String
+        Dim sDATANM As String
         Dim dtnow As String
         ' Reads and writes go through the default VALRIRO030 instance.
         Dim frm3 As VALRIRO030 = VALRIRO030
@@ -174,7 +174,7 @@ Partial Module FAHSM1
 
             ' Separators are stripped to form the key, e.g. 20191126093000 for file
             ' h_20191126093000.csv. Column 0 keeps the slashed form.
-            sTxpath = Replace(Replace(Replace(dtnow, "/", ""), ":", ""), " ", "")
+            sDATANM = Replace(Replace(Replace(dtnow, "/", ""), ":", ""), " ", "")
 
             ' gsTXEX is reset to a single element so only this one record line is built before
             ' cfn_TXExec.
@@ -186,7 +186,7 @@ Partial Module FAHSM1
             ' (name, birth, sex, menarche) are read back by position in fn_imp_ImpDataSet and
             ' sb_F102_GridDisp, so the order must not change.
             gsTXEX(0) &= dtnow & ","                                                                                    '1. 日付               [0]
-            gsTXEX(0) &= """" & frm3.txtF030001.Text.ToString.Replace("""", """""") & ""","                                                   '1. 名前                [1]
+            gsTXEX(0) &= """" & frm3.txtF030001.Text.Replace("""", """""") & ""","                                                   '1. 名前                [1]
             gsTXEX(0) &= fn_DateEdit(frm3.mtxF030002.Text) & ","                                                        '1. 生年月日           [2]
             gsTXEX(0) &= """" & frm3.cmbF030003.SelectedItem & ""","                                                    '1. 性別                [3]
             gsTXEX(0) &= fn_DateEdit(frm3.mtxF030004.Text) & ","                                                        '1. 月経開始時期   [4]
@@ -196,9 +196,9 @@ Partial Module FAHSM1
             gsTXEX(0) &= cfn_NullZERO(frm3.txtF030014.Text) & ","                                                       '4. 身長                 [14]
             ' These three fn_YosoSin calls differ only in the last argument: "" for final, "MAX"
             ' and "MIN".
-            gsTXEX(0) &= fn_YosoSin(CStr(frm3.cmbF030003.SelectedItem), cfn_NullZERO(frm3.txtF030012.Text), cfn_NullZERO(frm3.txtF030014.Text), "") & ","       '5. 最終予想身長 [15]
-            gsTXEX(0) &= fn_YosoSin(CStr(frm3.cmbF030003.SelectedItem), cfn_NullZERO(frm3.txtF030012.Text), cfn_NullZERO(frm3.txtF030014.Text), "MAX") & "," '5. 最大予想身長 [16]
-            gsTXEX(0) &= fn_YosoSin(CStr(frm3.cmbF030003.SelectedItem), cfn_NullZERO(frm3.txtF030012.Text), cfn_NullZERO(frm3.txtF030014.Text), "MIN") & "," '5. 最小予想身長 [17]
+            gsTXEX(0) &= fn_YosoSin(frm3.cmbF030003.SelectedItem, cfn_NullZERO(frm3.txtF030012.Text), cfn_NullZERO(frm3.txtF030014.Text), "") & ","       '5. 最終予想身長 [15]
+            gsTXEX(0) &= fn_YosoSin(frm3.cmbF030003.SelectedItem, cfn_NullZERO(frm3.txtF030012.Text), cfn_NullZERO(frm3.txtF030014.Text), "MAX") & "," '5. 最大予想身長 [16]
+            gsTXEX(0) &= fn_YosoSin(frm3.cmbF030003.SelectedItem, cfn_NullZERO(frm3.txtF030012.Text), cfn_NullZERO(frm3.txtF030014.Text), "MIN") & "," '5. 最小予想身長 [17]
             gsTXEX(0) &= fn_DateEdit(frm3.mtxF030031.Text) & ","                                                        '6. 生年月日          [31]
             gsTXEX(0) &= """" & frm3.cmdF030032.SelectedItem & ""","                                                    '6. 性別                [32]
             gsTXEX(0) &= cfn_NullZERO(frm3.txtF030033.Text) & ","                                                       '6. 身長                 [33]
@@ -218,8 +218,8 @@ Partial Module FAHSM1
 
             gsTXEX(0) &= cfn_NullZERO(frm3.lblF030101.Text) & ","                                                       'X. 生年月日          [101]
             gsTXEX(0) &= cfn_NullZERO(frm3.lblF030102.Text)                                                             'X. 性別                [102]
-            If cfn_TXExec("h_" & sTxpath, False, ".csv") = -1 Then
-                MessageBox.Show("登録できませんでした。(h_" & sTxpath & ")",
+            If cfn_TXExec("h_" & sDATANM, False, ".csv") = -1 Then
+                MessageBox.Show("登録できませんでした。(h_" & sDATANM & ")",
                                 "エラー",
                                 MessageBoxButtons.OK,
                                 MessageBoxIcon.Error)
@@ -228,7 +228,7 @@ Partial Module FAHSM1
             End If
             ' The measurement form opens h_<key>.csv with this key, and fn_F102_GetHightLight
             ' matches rows against it, so gfrmF020 must be set before this call.
-            gfrmF020.lblKEYDT.Text = sTxpath
+            gfrmF020.lblKEYDT.Text = sDATANM
             fn_imp_BaseDataSet = 1
 
         Catch ex As Exception
@@ -245,7 +245,6 @@ Partial Module FAHSM1
     '   測定一覧表示
     '****************************************************************************
     Public Sub sb_F102_Disp(ByVal frmFM As VALRIRO102)
-        Dim fpname As String    'ファイル名
         Dim uname As String     'ユーザー名
         Dim files() As String
 
@@ -284,10 +283,9 @@ Partial Module FAHSM1
     '****************************************************************************
     Public Sub sb_F102_GridDisp(ByVal frmFM As VALRIRO102, ByVal sFILNM As String)
         Dim filnm As String = ""      'ファイル名
-        Dim SetDate As String = ""    'インポートデータをセット
+        Dim BaseMenarche As String = ""    'インポートデータをセット
         Dim BaseBirth As String = ""  'インポートデータをセット
         Dim BaseSex As String = ""    'インポートデータをセット
-        Dim dtTbl As DataTable
         Dim sort As System.ComponentModel.ListSortDirection = ComponentModel.ListSortDirection.Ascending
 
         With frmFM
@@ -318,12 +316,12 @@ Partial Module FAHSM1
                     BaseSex = Trim(arrCsvData(j)(3))
                     ' A blank or zero menarche shows as empty. Otherwise a value such as 202005
                     ' shows as "2020年05月頃".
-                    SetDate = If(cfn_NullZERO(Replace(arrCsvData(j)(4), "/", "")) = 0,
+                    BaseMenarche = If(cfn_NullZERO(Replace(arrCsvData(j)(4), "/", "")) = 0,
                                   "",
                                   cfn_NullZERO(Replace(arrCsvData(j)(4), "/", "")).ToString("0000年00月頃"))
                     .DataGridView1.Rows.Add(BaseBirth,
                                             BaseSex,
-                                            SetDate,
+                                            BaseMenarche,
                                             filnm)
                 Next
 

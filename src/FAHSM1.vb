@@ -241,7 +241,6 @@ Partial Module FAHSM1
     '-------------------------------------------------------------------------------
     Function fn_Focus(ByVal sFrmName As String, ByVal oTXT As TextBox, _
                                    Optional ByVal sEDTCHR As String = "", Optional ByVal iIMEMODE As Integer = 0) As String
-        Dim sMSG As String = ""
 
         Select Case iIMEMODE
             Case 1
@@ -283,7 +282,6 @@ Partial Module FAHSM1
     '           続行不可 => メッセージあり　Validating=false
     '-------------------------------------------------------------------------------
     Function fn_NUM_Validating(ByVal oNUM As TextBox, ByVal sEDT As String) As String
-        Dim sMSG As String = ""         '戻り値
 
         Try
             Dim dTMP As Double = cfn_NullZERO(oNUM.Text)

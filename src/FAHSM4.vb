@@ -7,14 +7,12 @@ Module FAHSM4
     ''' </summary>
     Public Class SChartContoller2
         Public chart As Chart
-        Private chartType As String
 
         Public Sub New(ByVal chart As Chart)
             Me.chart = chart
         End Sub
 
         Public Sub setType(ByVal type As String)
-            chartType = type
             With chart.ChartAreas(0)
                 .AxisX.Title = "年齢（歳）"
                 .AxisX.Interval = 1
