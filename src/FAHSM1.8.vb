@@ -253,7 +253,7 @@ Partial Module FAHSM1
                 End If
 
                 '日付型に変換
-                base.BaseDate = dr.ToString("yyyyMMddHHmmss")
+                base.BaseDate = dr.ToString(VALRIROComDef.FORMAT_KEYDATE)
 
             Else
                 base.BaseDate = ""

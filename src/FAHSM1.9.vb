@@ -87,7 +87,7 @@ Partial Module FAHSM1
 
         Catch ex As Exception
 
-            fn_imp_ImpDataSet = "A002"
+            fn_imp_ImpDataSet = VALRIROComDef.ERR_CD_A002
             Exit Function
 
         End Try
@@ -113,7 +113,7 @@ Partial Module FAHSM1
 
         Catch ex As Exception
 
-            fn_imp_ImpDataSet = "A003"
+            fn_imp_ImpDataSet = VALRIROComDef.ERR_CD_A003
             Exit Function
         End Try
         ' An empty string means success. "A002" means the measurement step failed and "A003" the
@@ -223,20 +223,20 @@ Partial Module FAHSM1
                                 "エラー",
                                 MessageBoxButtons.OK,
                                 MessageBoxIcon.Error)
-                fn_imp_BaseDataSet = -1
+                fn_imp_BaseDataSet = VALRIROComDef.RESULT_NG
                 Exit Function
             End If
             ' The measurement form opens h_<key>.csv with this key, and fn_F102_GetHightLight
             ' matches rows against it, so gfrmF020 must be set before this call.
             gfrmF020.lblKEYDT.Text = sDATANM
-            fn_imp_BaseDataSet = 1
+            fn_imp_BaseDataSet = VALRIROComDef.RESULT_OK
 
         Catch ex As Exception
             MessageBox.Show("登録できませんでした。(h_" & setdate & ")",
                             "エラー",
                             MessageBoxButtons.OK,
                             MessageBoxIcon.Error)
-            fn_imp_BaseDataSet = -1
+            fn_imp_BaseDataSet = VALRIROComDef.RESULT_NG
             Exit Function
         End Try
 

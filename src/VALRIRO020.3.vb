@@ -166,7 +166,7 @@ Partial Friend Class VALRIRO020
                 ' other value is a failure, where ErrorCode takes precedence over ErrorMsg. If
                 ' both are empty, no message is shown, but the key is still rolled back.
                 Select Case frmINImport.Result
-                    Case 1
+                    Case VALRIROComDef.RESULT_OK
                         'インポート成功時処理
                         MessageBox.Show("インポートが完了しました。",
                                         "インポート完了",
@@ -174,7 +174,7 @@ Partial Friend Class VALRIRO020
                                         MessageBoxIcon.Information)
                         sb_F020_Disp(gfrmF020, True)
 
-                    Case 2
+                    Case VALRIROComDef.RESULT_CANCEL
                         MessageBox.Show("インポート処理を取り消しました。",
                                             "インポート中止",
                                             MessageBoxButtons.OK,
@@ -197,7 +197,7 @@ Partial Friend Class VALRIRO020
             End If
 
         Catch ex As Exception
-            VALRIROComMsg.fn_ShowSysErrMsg("A999", "インポート")
+            VALRIROComMsg.fn_ShowSysErrMsg(VALRIROComDef.ERR_CD_A999, "インポート")
             'ロールバック
             gfrmF020.lblKEYDT.Text = strKEYDT
         End Try
@@ -353,7 +353,7 @@ Partial Friend Class VALRIRO020
 
 
         Catch ex As Exception
-            VALRIROComMsg.fn_ShowSysErrMsg("B999", "エクスポート")
+            VALRIROComMsg.fn_ShowSysErrMsg(VALRIROComDef.ERR_CD_B999, "エクスポート")
         Finally
             gfrmF040.Dispose()
             'ロールバック

@@ -72,7 +72,7 @@ Public Class VALRIRO101
             ' are read by every later step, so both checks must pass before anything is written.
             lsHENKEY = FAHSM1.fn_imp_BaseRecodCheck(Exsheet, baseSrt) '基本情報
             If lsHENKEY <> "" Then
-                Me.Result = -1
+                Me.Result = VALRIROComDef.RESULT_NG
                 Me.ErrorCode = ""
                 Me.ErrorMsg = lsHENKEY
                 Me.Close()
@@ -82,7 +82,7 @@ Public Class VALRIRO101
 
             lsHENKEY = FAHSM1.fn_imp_ImpRecodCheck(Exsheet, impData) '日付情報を除く全てのデータレイアウトチェック
             If lsHENKEY <> "" Then
-                Me.Result = -1
+                Me.Result = VALRIROComDef.RESULT_NG
                 Me.ErrorCode = ""
                 Me.ErrorMsg = lsHENKEY
                 Me.Close()
@@ -164,8 +164,8 @@ Public Class VALRIRO101
                                     '   基本情報インポート
                                     '-----------------------------------------------------------------------
                                     Me.ProgressBar1.Value = 6
-                                    If FAHSM1.fn_imp_BaseDataSet(FAHSM1.gfrmF102.udate, VALRIRO030impData, baseSrt) <> 1 Then
-                                        Me.Result = -1
+                                    If FAHSM1.fn_imp_BaseDataSet(FAHSM1.gfrmF102.udate, VALRIRO030impData, baseSrt) <> VALRIROComDef.RESULT_OK Then
+                                        Me.Result = VALRIROComDef.RESULT_NG
                                         Me.ErrorCode = ""
                                         Me.Close()
                                         Me.Dispose()
@@ -187,7 +187,7 @@ Public Class VALRIRO101
                                     Me.ProgressBar1.Value = 7
                                     lsHENKEY = FAHSM1.fn_imp_ImpDataSet(baseSrt.BaseDate, actF020, Exsheet, impData, True)
                                     If Not String.IsNullOrEmpty(lsHENKEY) Then
-                                        Me.Result = -1
+                                        Me.Result = VALRIROComDef.RESULT_NG
                                         Me.ErrorCode = lsHENKEY
                                         Me.Close()
                                         Me.Dispose()
@@ -201,7 +201,7 @@ Public Class VALRIRO101
                                     '' F020 データセット
                                     FAHSM1.fn_F020_DATA(actF020, False, True)
                                     If FAHSM1.ResultValue_fn_F020_DATA = False Then
-                                        Me.Result = -1
+                                        Me.Result = VALRIROComDef.RESULT_NG
                                         Me.ErrorCode = ""
                                         Me.Close()
                                         Me.Dispose()
@@ -209,7 +209,7 @@ Public Class VALRIRO101
                                     End If
 
                                     Me.ProgressBar1.Value = 10
-                                    Me.Result = 1
+                                    Me.Result = VALRIROComDef.RESULT_OK
                                     Me.Close()
                                     Me.Dispose()
                                     Return
@@ -217,7 +217,7 @@ Public Class VALRIRO101
                                 ElseIf FAHSM1.gfrmF102.DialogResult = Windows.Forms.DialogResult.Yes Then
                                     ' A new 14-digit key from the local clock. It matches the
                                     ' h_2*.csv search pattern, so a later name search can find it.
-                                    baseSrt.BaseDate = Now.ToString("yyyyMMddHHmmss")
+                                    baseSrt.BaseDate = Now.ToString(VALRIROComDef.FORMAT_KEYDATE)
                                     actF020.lblKEYDT.Text = baseSrt.BaseDate
                                     baseSrt.BaseName = FAHSM1.gfrmF102.uname
 
@@ -225,8 +225,8 @@ Public Class VALRIRO101
                                     '   基本情報インポート
                                     '-----------------------------------------------------------------------
                                     Me.ProgressBar1.Value = 6
-                                    If FAHSM1.fn_imp_BaseDataSet(baseSrt.BaseDate, VALRIRO030impData, baseSrt) <> 1 Then
-                                        Me.Result = -1
+                                    If FAHSM1.fn_imp_BaseDataSet(baseSrt.BaseDate, VALRIRO030impData, baseSrt) <> VALRIROComDef.RESULT_OK Then
+                                        Me.Result = VALRIROComDef.RESULT_NG
                                         Me.ErrorCode = ""
                                         Me.Close()
                                         Me.Dispose()
@@ -244,7 +244,7 @@ Public Class VALRIRO101
                                     Me.ProgressBar1.Value = 7
                                     lsHENKEY = FAHSM1.fn_imp_ImpDataSet(baseSrt.BaseDate, actF020, Exsheet, impData, False)
                                     If Not String.IsNullOrEmpty(lsHENKEY) Then
-                                        Me.Result = -1
+                                        Me.Result = VALRIROComDef.RESULT_NG
                                         Me.ErrorCode = lsHENKEY
                                         Me.Close()
                                         Me.Dispose()
@@ -258,7 +258,7 @@ Public Class VALRIRO101
                                     ' F020 データセット
                                     FAHSM1.fn_F020_DATA(actF020, False, True)
                                     If FAHSM1.ResultValue_fn_F020_DATA = False Then
-                                        Me.Result = -1
+                                        Me.Result = VALRIROComDef.RESULT_NG
                                         Me.ErrorCode = ""
                                         Me.Close()
                                         Me.Dispose()
@@ -266,14 +266,14 @@ Public Class VALRIRO101
                                     End If
 
                                     Me.ProgressBar1.Value = 10
-                                    Me.Result = 1
+                                    Me.Result = VALRIROComDef.RESULT_OK
                                     Me.Close()
                                     Me.Dispose()
                                     Return
                                 Else
                                     ' Result 2 tells the caller the user declined, which is
                                     ' different from a failure.
-                                    Me.Result = 2
+                                    Me.Result = VALRIROComDef.RESULT_CANCEL
                                     Me.Close()
                                     Me.Dispose()
                                     Return
@@ -285,8 +285,8 @@ Public Class VALRIRO101
                         ' Any exception while loading or matching a history file, including those
                         ' raised by the import steps nested inside this block, is reported as
                         ' A001.
-                        Me.Result = -1
-                        Me.ErrorCode = "A001"
+                        Me.Result = VALRIROComDef.RESULT_NG
+                        Me.ErrorCode = VALRIROComDef.ERR_CD_A001
                         Me.Close()
                         Me.Dispose()
                         Return
@@ -300,14 +300,14 @@ Public Class VALRIRO101
                 '-----------------------------------------------------------------------
 
                 '現在時刻に基づいて新規作成
-                baseSrt.BaseDate = Now.ToString("yyyyMMddHHmmss")
+                baseSrt.BaseDate = Now.ToString(VALRIROComDef.FORMAT_KEYDATE)
                 ' No history row matched the name, so the record is created under the current-time
                 ' key set just above.
                 actF020.lblKEYDT.Text = baseSrt.BaseDate  ' キー日付
 
                 Me.ProgressBar1.Value = 6
-                If FAHSM1.fn_imp_BaseDataSet(baseSrt.BaseDate, VALRIRO030impData, baseSrt) <> 1 Then
-                    Me.Result = -1
+                If FAHSM1.fn_imp_BaseDataSet(baseSrt.BaseDate, VALRIRO030impData, baseSrt) <> VALRIROComDef.RESULT_OK Then
+                    Me.Result = VALRIROComDef.RESULT_NG
                     Me.ErrorCode = ""
                     Me.Close()
                     Me.Dispose()
@@ -325,7 +325,7 @@ Public Class VALRIRO101
                 Me.ProgressBar1.Value = 7
                 lsHENKEY = FAHSM1.fn_imp_ImpDataSet(baseSrt.BaseDate, actF020, Exsheet, impData, False)
                 If Not String.IsNullOrEmpty(lsHENKEY) Then
-                    Me.Result = -1
+                    Me.Result = VALRIROComDef.RESULT_NG
                     Me.ErrorCode = lsHENKEY
                     Me.Close()
                     Me.Dispose()
@@ -339,7 +339,7 @@ Public Class VALRIRO101
                 '' F020 データセット
                 FAHSM1.fn_F020_DATA(actF020, False, True)
                 If FAHSM1.ResultValue_fn_F020_DATA = False Then
-                    Me.Result = -1
+                    Me.Result = VALRIROComDef.RESULT_NG
                     Me.ErrorCode = ""
                     Me.Close()
                     Me.Dispose()
@@ -347,7 +347,7 @@ Public Class VALRIRO101
                 End If
 
                 Me.ProgressBar1.Value = 10
-                Me.Result = 1
+                Me.Result = VALRIROComDef.RESULT_OK
                 Me.Close()
                 Me.Dispose()
                 Return
@@ -409,8 +409,8 @@ Public Class VALRIRO101
                             ' つじつまがあう部分についてベース情報を書き換える処理を加えるようにする。
 
                             Me.ProgressBar1.Value = 6
-                            If FAHSM1.fn_imp_BaseDataSet(baseSrt.BaseDate, VALRIRO030impData, baseSrt) <> 1 Then
-                                Me.Result = -1
+                            If FAHSM1.fn_imp_BaseDataSet(baseSrt.BaseDate, VALRIRO030impData, baseSrt) <> VALRIROComDef.RESULT_OK Then
+                                Me.Result = VALRIROComDef.RESULT_NG
                                 Me.ErrorCode = ""
                                 Me.Close()
                                 Me.Dispose()
@@ -429,7 +429,7 @@ Public Class VALRIRO101
                             ' True because h_<key>.csv was found for this key.
                             lsHENKEY = FAHSM1.fn_imp_ImpDataSet(baseSrt.BaseDate, actF020, Exsheet, impData, True)
                             If Not String.IsNullOrEmpty(lsHENKEY) Then
-                                Me.Result = -1
+                                Me.Result = VALRIROComDef.RESULT_NG
                                 Me.ErrorCode = lsHENKEY
                                 Me.Close()
                                 Me.Dispose()
@@ -443,7 +443,7 @@ Public Class VALRIRO101
                             '' F020 データセット
                             FAHSM1.fn_F020_DATA(actF020, False, True)
                             If FAHSM1.ResultValue_fn_F020_DATA = False Then
-                                Me.Result = -1
+                                Me.Result = VALRIROComDef.RESULT_NG
                                 Me.ErrorCode = ""
                                 Me.Close()
                                 Me.Dispose()
@@ -451,13 +451,13 @@ Public Class VALRIRO101
                             End If
 
                             Me.ProgressBar1.Value = 10
-                            Me.Result = 1
+                            Me.Result = VALRIROComDef.RESULT_OK
                             Me.Close()
                             Me.Dispose()
                             Return
                         Else
                             ' CANCELの場合はなにもしない。
-                            Me.Result = 2
+                            Me.Result = VALRIROComDef.RESULT_CANCEL
                             Me.Close()
                             Me.Dispose()
                             Return
@@ -471,8 +471,8 @@ Public Class VALRIRO101
                     Me.ProgressBar1.Value = 6
                     ' All three fields match, so the import continues under the sheet's key
                     ' without asking.
-                    If FAHSM1.fn_imp_BaseDataSet(baseSrt.BaseDate, VALRIRO030impData, baseSrt) <> 1 Then
-                        Me.Result = -1
+                    If FAHSM1.fn_imp_BaseDataSet(baseSrt.BaseDate, VALRIRO030impData, baseSrt) <> VALRIROComDef.RESULT_OK Then
+                        Me.Result = VALRIROComDef.RESULT_NG
                         Me.ErrorCode = ""
                         Me.Close()
                         Me.Dispose()
@@ -490,7 +490,7 @@ Public Class VALRIRO101
                     Me.ProgressBar1.Value = 7
                     lsHENKEY = FAHSM1.fn_imp_ImpDataSet(baseSrt.BaseDate, actF020, Exsheet, impData, True)
                     If Not String.IsNullOrEmpty(lsHENKEY) Then
-                        Me.Result = -1
+                        Me.Result = VALRIROComDef.RESULT_NG
                         Me.ErrorCode = lsHENKEY
                         Me.Close()
                         Me.Dispose()
@@ -504,7 +504,7 @@ Public Class VALRIRO101
                     '' F020 データセット
                     FAHSM1.fn_F020_DATA(actF020, False, True)
                     If FAHSM1.ResultValue_fn_F020_DATA = False Then
-                        Me.Result = -1
+                        Me.Result = VALRIROComDef.RESULT_NG
                         Me.ErrorCode = ""
                         Me.Close()
                         Me.Dispose()
@@ -512,16 +512,16 @@ Public Class VALRIRO101
                     End If
 
                     Me.ProgressBar1.Value = 10
-                    Me.Result = 1
+                    Me.Result = VALRIROComDef.RESULT_OK
                     Me.Close()
                     ' This path has no Return. It continues to the Close and Dispose after the If
                     ' block.
                     Me.Dispose()
                 Catch ex As Exception
-                    Me.Result = -1
+                    Me.Result = VALRIROComDef.RESULT_NG
                     ' This code covers the field comparison, including date parse failures, and
                     ' every import step run inside this block.
-                    Me.ErrorCode = "A004"
+                    Me.ErrorCode = VALRIROComDef.ERR_CD_A004
                     Me.Close()
                     Me.Dispose()
                     Return
@@ -533,8 +533,8 @@ Public Class VALRIRO101
                 Me.ProgressBar1.Value = 6
                 ' The sheet supplied a key but no rows were read from h_<key>.csv. The record is
                 ' created under that key, and the import gets False.
-                If FAHSM1.fn_imp_BaseDataSet(baseSrt.BaseDate, VALRIRO030impData, baseSrt) <> 1 Then
-                    Me.Result = -1
+                If FAHSM1.fn_imp_BaseDataSet(baseSrt.BaseDate, VALRIRO030impData, baseSrt) <> VALRIROComDef.RESULT_OK Then
+                    Me.Result = VALRIROComDef.RESULT_NG
                     Me.ErrorCode = ""
                     Me.Close()
                     Me.Dispose()
@@ -552,7 +552,7 @@ Public Class VALRIRO101
                 Me.ProgressBar1.Value = 7
                 lsHENKEY = FAHSM1.fn_imp_ImpDataSet(baseSrt.BaseDate, actF020, Exsheet, impData, False)
                 If Not String.IsNullOrEmpty(lsHENKEY) Then
-                    Me.Result = -1
+                    Me.Result = VALRIROComDef.RESULT_NG
                     Me.ErrorCode = lsHENKEY
                     Me.Close()
                     Me.Dispose()
@@ -566,7 +566,7 @@ Public Class VALRIRO101
                 '' F020 データセット
                 FAHSM1.fn_F020_DATA(actF020, False, True)
                 If FAHSM1.ResultValue_fn_F020_DATA = False Then
-                    Me.Result = -1
+                    Me.Result = VALRIROComDef.RESULT_NG
                     Me.ErrorCode = ""
                     Me.Close()
                     Me.Dispose()
@@ -574,7 +574,7 @@ Public Class VALRIRO101
                 End If
 
                 Me.ProgressBar1.Value = 10
-                Me.Result = 1
+                Me.Result = VALRIROComDef.RESULT_OK
                 Me.Close()
                 Me.Dispose()
                 Return
@@ -584,7 +584,7 @@ Public Class VALRIRO101
         Catch ex As Exception
             ' Any other exception shows system error A999 and closes the form. Result keeps the
             ' value it had before the exception.
-            VALRIROComMsg.fn_ShowSysErrMsg("A999", "インポート")
+            VALRIROComMsg.fn_ShowSysErrMsg(VALRIROComDef.ERR_CD_A999, "インポート")
             Me.Close()
             Me.Dispose()
         End Try

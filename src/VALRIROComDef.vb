@@ -9,7 +9,7 @@ Public Class VALRIROComDef
     Public Const FORMAT_KEYDATE As String = "yyyyMMddHHmmss"
 
     ''' <summary>
-    ''' The three result codes are distinct, and none of them is 0.
+    ''' Result codes of the import (VALRIRO101.Result and fn_imp_BaseDataSet).
     ''' </summary>
     Public Const RESULT_OK As Integer = 1
     Public Const RESULT_NG As Integer = -1
