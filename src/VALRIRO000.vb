@@ -13,7 +13,8 @@ Public Class VALRIRO000
         Me.KeyPreview = True
         Activate()
 
-        ' gsEVID is read in FormClosing to tell a close after registration from any other close.
+        ' gsEVID is read by the caller after ShowDialog to tell a close after registration from any
+        ' other close.
         gsEVID = ""
 
         btnF000091.Focus()
@@ -70,8 +71,8 @@ Public Class VALRIRO000
                 & "登録完了", "登録完了", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Close()
         Else
-            ' Cleared so that FormClosing does not treat a later close as one following a
-            ' successful registration.
+            ' Cleared so that the caller does not treat a later close as one following a successful
+            ' registration.
             gsEVID = ""
             MessageBox.Show(sRET, "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
 

@@ -1,5 +1,5 @@
 Public Class VALRIRO012
-    Private Sub VALRIRO010_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub VALRIRO012_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Text = "ヘルスメイト"
 
         '--- フォームの位置指定 ---
@@ -53,12 +53,12 @@ Public Class VALRIRO012
     Private Sub txtBCOLOR_Leave(sender As Object, e As EventArgs) Handles txtF012002.Leave
 
         Try
-            Dim ctrlName As TextBox = sender
-            ctrlName.BackColor = Color.FromKnownColor(KnownColor.Window)
+            Dim txtWK As TextBox = sender
+            txtWK.BackColor = Color.FromKnownColor(KnownColor.Window)
         Catch ex As Exception
             Try
-                Dim ctrlName As MaskedTextBox = sender
-                ctrlName.BackColor = Color.FromKnownColor(KnownColor.Window)
+                Dim txtWK As MaskedTextBox = sender
+                txtWK.BackColor = Color.FromKnownColor(KnownColor.Window)
             Catch exx As Exception
             End Try
 
@@ -289,7 +289,7 @@ Public Class VALRIRO012
         (Optional ByVal initialDirectory As String = Nothing,
          Optional ByVal defaultFileName As String = Nothing) As String
 
-        Dim GetFolderPath As New SaveFileDialog() With {
+        Dim dialog As New SaveFileDialog() With {
         .FileName = IIf(IsNothing(defaultFileName), "", defaultFileName),
         .InitialDirectory = IIf(IsNothing(initialDirectory), ".\", initialDirectory),
         .Filter = "FAHSバックアップファイル(*.bak;)|*.bak|すべてのファイル(*.*)|*.*",
@@ -301,10 +301,10 @@ Public Class VALRIRO012
         }
 
         '↓　フォルダ選択ダイアログを表示する
-        If GetFolderPath.ShowDialog() = DialogResult.OK Then
-            Return GetFolderPath.FileName
+        If dialog.ShowDialog() = DialogResult.OK Then
+            Return dialog.FileName
         End If
-        GetFolderPath = Nothing
+        dialog = Nothing
 
 
         Return Nothing
@@ -320,7 +320,7 @@ Public Class VALRIRO012
         (Optional ByVal initialDirectory As String = Nothing,
          Optional ByVal defaultFileName As String = Nothing) As String
 
-        Dim GetFolderPath As New OpenFileDialog() With {
+        Dim dialog As New OpenFileDialog() With {
         .FileName = IIf(IsNothing(defaultFileName), "", defaultFileName),
         .InitialDirectory = IIf(IsNothing(initialDirectory), ".\", initialDirectory),
         .Filter = "FAHSバックアップファイル(*.bak;)|*.bak|すべてのファイル(*.*)|*.*",
@@ -332,10 +332,10 @@ Public Class VALRIRO012
         }
 
         '↓　フォルダ選択ダイアログを表示する
-        If GetFolderPath.ShowDialog() = DialogResult.OK Then
-            Return GetFolderPath.FileName
+        If dialog.ShowDialog() = DialogResult.OK Then
+            Return dialog.FileName
         End If
-        GetFolderPath = Nothing
+        dialog = Nothing
 
 
         Return Nothing

@@ -404,9 +404,9 @@ Partial Friend Class VALRIRO020
 
         ' GetFiles returns an empty array rather than Nothing, so UBound < 0 means no h_2*.csv
         ' file exists. In that case the screen closes, because there is no one to measure.
-        Dim lines() As String = IO.Directory.GetFiles(FAComST.gsDATAFOLDER, "h_2*.csv")
+        Dim hFiles() As String = IO.Directory.GetFiles(FAComST.gsDATAFOLDER, "h_2*.csv")
 
-        If lines Is Nothing OrElse UBound(lines) < 0 Then
+        If hFiles Is Nothing OrElse UBound(hFiles) < 0 Then
             MessageBox.Show("測定対象者が登録されていないため終了します。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Me.Close()
             Exit Sub

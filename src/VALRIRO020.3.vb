@@ -130,7 +130,6 @@ Partial Friend Class VALRIRO020
                 End Try
 
                 Dim frmINImportF020 As New VALRIRO020
-                Dim frmDataF020 As BASE = Nothing
                 Dim frmINImportF030 As New VALRIRO030
 
                 '画面値クリア

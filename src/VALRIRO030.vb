@@ -10,7 +10,7 @@ Public Class VALRIRO030
     '''<returns>
     '''</returns>
     ''-------------------------------------------------------------------------------
-    Private Sub VALRIRO000_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub VALRIRO030_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = "ヘルスメイト"
         '----- フォーム中央寄せ設定
         Me.Left = CInt((Screen.PrimaryScreen.Bounds.Width - Me.Width) / 2)
@@ -27,7 +27,7 @@ Public Class VALRIRO030
         Me.KeyPreview = True
 
         '----- テキストボックスのクリア
-        FAHSM1.sb_F030_Clear(CType(Me, Form))
+        FAHSM1.sb_F030_Clear(Me)
 
         '----- KEY項目が引き継がれていれば
         If Not (FAComST.cfn_Null(lblKEYDT.Text) = "") Then
@@ -35,7 +35,7 @@ Public Class VALRIRO030
             ' intact or edit mode will never be detected.
             lblF030TIT.Text = "測定対象者の【修正】"
             '------- カラムにデータのセット
-            FAHSM1.sb_F030_Disp(CType(Me, Form))
+            FAHSM1.sb_F030_Disp(Me)
             '----- KEY項目が引き継がれていなければ
         Else
             lblF030TIT.Text = "測定対象者の新規登録"
@@ -138,7 +138,7 @@ Public Class VALRIRO030
 
     End Sub
     '----入力後のチェック処理--
-    Private Sub txtF030002_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtF030012.Validating, txtF030014.Validating, txtF030033.Validating, txtF030034.Validating, _
+    Private Sub txtF0300HW_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtF030012.Validating, txtF030014.Validating, txtF030033.Validating, txtF030034.Validating, _
             txtF030043.Validating, txtF030044.Validating, _
             txtF030053.Validating, txtF030054.Validating, _
             txtF030063.Validating, txtF030064.Validating
@@ -242,7 +242,7 @@ Public Class VALRIRO030
         End If
 
         '----登録処理
-        strMSG = FAHSM1.fn_F030_DATA(CType(Me, Form))
+        strMSG = FAHSM1.fn_F030_DATA(Me)
 
         If strMSG <> "" Then
             '----登録時エラーが発生すると

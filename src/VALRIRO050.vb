@@ -97,32 +97,32 @@ Public Class VALRIRO050
 
     Private Sub drawSample(ByVal id As String)
         If type <> "身長" Then Exit Sub
-        Dim outmessage As String = fcc.drawSampleFromID(gsDATAFOLDER & "h_ex_height.csv", gsDATAFOLDER & "i_ex_height.csv", id)
+        fcc.drawSampleFromID(gsDATAFOLDER & "h_ex_height.csv", gsDATAFOLDER & "i_ex_height.csv", id)
         If gbDEBUG Then Label2.Text = textLabel2_height & "（" & fcc.SampleID & "-" & fcc.SampleTG & "）"
 
     End Sub
 
     Private Sub sampleInc(ByVal arg As Integer, ByVal group As String)
         If type <> "身長" Then Exit Sub
-        Dim idx As List(Of String)
+        Dim ids As List(Of String)
         If group = "best5" Then
-            idx = sampleID_best5.ToList()
+            ids = sampleID_best5.ToList()
         Else
-            idx = sampleID_best10.ToList()
+            ids = sampleID_best10.ToList()
         End If
-        Dim ix As Integer = idx.FindIndex(Function(s) s = sampleID)
+        Dim ix As Integer = ids.FindIndex(Function(s) s = sampleID)
         If ix > -1 Then
             ' Adding Count before Mod keeps the index non-negative, because VB Mod takes the sign
             ' of the dividend. With 5 IDs, ix 4 and arg 1 gives (4+1+5) Mod 5 = 0, and ix 0 with
             ' arg -1 gives 4. This holds while arg is between -Count and Count.
-            sampleID = idx(((ix + arg + idx.Count) Mod idx.Count))
+            sampleID = ids(((ix + arg + ids.Count) Mod ids.Count))
             fcc.drawSampleFromID(gsDATAFOLDER & "h_ex_height.csv", gsDATAFOLDER & "i_ex_height.csv", sampleID)
             Label2.Text = textLabel2_height & "（" & fcc.SampleID & "-" & fcc.SampleTG & "）"
-        ElseIf idx.Count > 0 Then
+        ElseIf ids.Count > 0 Then
             If arg > 0 Then
-                sampleID = idx.First()
+                sampleID = ids.First()
             Else
-                sampleID = idx.Last()
+                sampleID = ids.Last()
             End If
             fcc.drawSampleFromID(gsDATAFOLDER & "h_ex_height.csv", gsDATAFOLDER & "i_ex_height.csv", sampleID)
             Label2.Text = textLabel2_height & "（" & fcc.SampleID & "-" & fcc.SampleTG & "）"
