@@ -108,7 +108,6 @@ Public Class VALRIRO101
             ' subject name. Otherwise h_<key>.csv is compared field by field.
             If baseSrt.BaseDate = "" Then
 
-                Dim d = 0
                 ' Keys are 14 digits of yyyyMMddHHmmss, so sorting the file names puts the oldest
                 ' history first. Every branch taken on a name match returns, so only the first
                 ' matching row of the first matching file is ever used.
@@ -291,9 +290,6 @@ Public Class VALRIRO101
                         Me.Dispose()
                         Return
                     End Try
-                    If d = 1 Then
-                        Exit For
-                    End If
                 Next
                 '-----------------------------------------------------------------------
                 '   基本情報インポート
@@ -370,10 +366,10 @@ Public Class VALRIRO101
                     Dim mismatch As New VALRIRO104
 
                     ' Each difference adds one entry to all three lists. An index therefore refers
-                    ' to the same field in MismatchedImport, MismatchedBase and Subject.
+                    ' to the same field in MismatchedRegistered, MismatchedImport and Subject.
                     If (RTrim(FAHSM1.arrCsvData(0)(1)) <> baseSrt.BaseName) Then
-                        mismatch.MismatchedImport.Add(FAHSM1.arrCsvData(0)(1))
-                        mismatch.MismatchedBase.Add(baseSrt.BaseName)
+                        mismatch.MismatchedRegistered.Add(FAHSM1.arrCsvData(0)(1))
+                        mismatch.MismatchedImport.Add(baseSrt.BaseName)
                         mismatch.Subject.Add("氏名")
                     End If
 
@@ -382,22 +378,22 @@ Public Class VALRIRO101
                         ' Both dates are parsed with the current culture. A value that cannot be
                         ' parsed throws and ends up as A004. The reformatted text is only for
                         ' display in the dialog.
-                        Dim toImportDateTime As DateTime = DateTime.Parse(FAHSM1.arrCsvData(0)(2))
-                        Dim toBaseDateTime As DateTime = DateTime.Parse(baseSrt.BaseBirth)
-                        mismatch.MismatchedImport.Add(toImportDateTime.ToString("yyyy年M月d日"))
-                        mismatch.MismatchedBase.Add(toBaseDateTime.ToString("yyyy年M月d日"))
+                        Dim registeredBirth As DateTime = DateTime.Parse(FAHSM1.arrCsvData(0)(2))
+                        Dim importBirth As DateTime = DateTime.Parse(baseSrt.BaseBirth)
+                        mismatch.MismatchedRegistered.Add(registeredBirth.ToString("yyyy年M月d日"))
+                        mismatch.MismatchedImport.Add(importBirth.ToString("yyyy年M月d日"))
                         mismatch.Subject.Add("生年月日")
                     End If
 
                     ' 被験者の性別も比較
                     If (RTrim(FAHSM1.arrCsvData(0)(3)) <> baseSrt.BaseSex) Then
-                        mismatch.MismatchedImport.Add(FAHSM1.arrCsvData(0)(3))
-                        mismatch.MismatchedBase.Add(baseSrt.BaseSex)
+                        mismatch.MismatchedRegistered.Add(FAHSM1.arrCsvData(0)(3))
+                        mismatch.MismatchedImport.Add(baseSrt.BaseSex)
                         mismatch.Subject.Add("性別")
                     End If
 
                     ' 一致していない場合のみデータを表示する。
-                    If mismatch.MismatchedBase.Count Then
+                    If mismatch.MismatchedImport.Count Then
                         mismatch.ShowDialog()
                         mismatch.Close()
                         mismatch.Dispose()

@@ -3,14 +3,13 @@ Public Class VALRIRO104
     ''' The three lists are matched by index and must be filled before the form loads, because Load
     ''' reads them once.
     ''' </summary>
+    Property MismatchedRegistered As New ArrayList
     Property MismatchedImport As New ArrayList
-    Property MismatchedBase As New ArrayList
     Property Subject As New ArrayList
 
     Private Sub VALRIRO104_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim data As TestData
-        Dim row As Integer
-        Dim plan As New ArrayList
+        Dim data As MismatchRow
+        Dim rows As New ArrayList
 
         'フォームタイトル表示
         Me.Text = "ヘルスメイト"
@@ -33,20 +32,20 @@ Public Class VALRIRO104
 
         Button2.Focus()
 
-        ' The loop count comes from MismatchedImport, so Subject and MismatchedBase need at least
-        ' as many entries or indexing throws.
-        For i As Integer = 0 To MismatchedImport.Count - 1
+        ' The loop count comes from MismatchedRegistered, so Subject and MismatchedImport need at
+        ' least as many entries or indexing throws.
+        For i As Integer = 0 To MismatchedRegistered.Count - 1
 
-            data = New TestData
+            data = New MismatchRow
             data.ItemName = Subject(i)
-            data.Registered = CStr(MismatchedImport(i))
-            data.Import = CStr(MismatchedBase(i))
-            plan.Add(data)
+            data.Registered = CStr(MismatchedRegistered(i))
+            data.Import = CStr(MismatchedImport(i))
+            rows.Add(data)
         Next i
 
-        ' Columns bind by DataPropertyName to the TestData property names, so renaming a property
+        ' Columns bind by DataPropertyName to the MismatchRow property names, so renaming a property
         ' leaves its column empty.
-        DataGridView1.DataSource = plan
+        DataGridView1.DataSource = rows
 
         ' A current row exists only when at least one item was passed in.
         DataGridView1.Rows(DataGridView1.CurrentRow.Index).Selected = True
@@ -94,7 +93,7 @@ Public Class VALRIRO104
 
     End Sub
 
-    Private Class TestData
+    Private Class MismatchRow
         Private mImpot As String
         Private mItemName As String
         Private mRegistered As String
