@@ -77,4 +77,10 @@ Partial Class VALRIRO020
     Friend WithEvents F020021_10 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents F020021_4 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents F020021_5 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents F020021_6 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents F020021_7 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents F020021_8 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents F020021_9 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox
+    Friend WithEvents btnF020091 As System.Windows.Forms.Button
 End Class
