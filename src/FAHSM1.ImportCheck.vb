@@ -628,9 +628,9 @@ Partial Module FAHSM1
         Dim strWeight As String = Nothing
         Dim strBodyFatPcnt As String = Nothing
 
-        Dim strYear As String
-        Dim strMonth As String
-        Dim strDay As String
+        Dim strInpDate As String
+        Dim strInpHeight As String
+        Dim strInpWeight As String
         Dim cellValue As String
         Dim strMsg As String
         Dim cells As Excel.Range
@@ -652,24 +652,24 @@ Partial Module FAHSM1
             For excelRow As Integer = 0 To IMPORT_RECORD_MAX
 
                 '-----------------------------------------------
-                '測定日（年）のチェック
+                '測定日のチェック
                 '-----------------------------------------------
                 excelRange = CType(cells(9 + excelRow, 2), Excel.Range)
-                strYear = CType(excelRange.Value, String)
+                strInpDate = CType(excelRange.Value, String)
                 Runtime.InteropServices.Marshal.ReleaseComObject(excelRange)
 
                 '-----------------------------------------------
-                '測定日（月）のチェック
+                '身長のチェック
                 '-----------------------------------------------
                 excelRange = CType(cells(9 + excelRow, 3), Excel.Range)
-                strMonth = CType(excelRange.Value, String)
+                strInpHeight = CType(excelRange.Value, String)
                 Runtime.InteropServices.Marshal.ReleaseComObject(excelRange)
 
                 '-----------------------------------------------
-                '測定日（日）のチェック
+                '体重のチェック
                 '-----------------------------------------------
                 excelRange = CType(cells(9 + excelRow, 4), Excel.Range)
-                strDay = CType(excelRange.Value, String)
+                strInpWeight = CType(excelRange.Value, String)
                 Runtime.InteropServices.Marshal.ReleaseComObject(excelRange)
 
                 ' Column E is read only for ver3.0. The older layout passes an empty string in its
@@ -690,7 +690,7 @@ Partial Module FAHSM1
                 strWeight = ""
                 strBodyFatPcnt = ""
 
-                If VALRIROComCheck.fn_imp_CorCheck(strYear, strMonth, strDay, cellValue,
+                If VALRIROComCheck.fn_imp_CorCheck(strInpDate, strInpHeight, strInpWeight, cellValue,
                                    "測定データ" & (excelRow + 1).ToString("D") & "行目",
                                    strTestDate, strHeight, strWeight, strBodyFatPcnt, strMsg, strVer) Then
                     ' A row counts as empty when date, height and weight all come back empty. A
