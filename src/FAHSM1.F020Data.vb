@@ -5,7 +5,7 @@ Partial Module FAHSM1
         ResultValue_fn_F020_DATA = True
 
         With frmFM
-            Dim btch As Boolean = False
+            Dim bMatch As Boolean = False
 
             If bReUPD = False Then
                 For iX As Integer = 0 To .grdF020020.RowCount - 1
@@ -32,12 +32,12 @@ Partial Module FAHSM1
                             .grdF020020.Rows(iX).Cells(9).Value = .lblF020008_D.Text
 
                         End If
-                        btch = True
+                        bMatch = True
                         Exit For
                     End If
                 Next
 
-                If btch = False And bDEL = False Then
+                If bMatch = False And bDEL = False Then
                     .grdF020020.Rows.Add(New Object() {fn_DateEdit(.mtxF020001.Text), cfn_NullZERO(.txtF020002.Text).ToString("#0.0  "), cfn_NullZERO(.txtF020003.Text).ToString("#0.0  "), IIf(cfn_NullZERO(.txtF020009.Text) = 0, "", cfn_NullZERO(.txtF020009.Text).ToString("#0.0  ")), cfn_NullZERO(.lblF020004.Text).ToString("#0.00  "), cfn_NullZERO(.lblF020005.Text).ToString("#0.00  "), .lblF020005_D.Text, .lblF020006_D.Text, .lblF020007_D.Text, .lblF020008_D.Text})
                 End If
             End If

@@ -111,25 +111,25 @@ Public Class VALRIRO101
                 ' Keys are 14 digits of yyyyMMddHHmmss, so sorting the file names puts the oldest
                 ' history first. Every branch taken on a name match returns, so only the first
                 ' matching row of the first matching file is ever used.
-                Dim ImportFiles() As String = Directory.GetFiles(FAComST.gsDATAFOLDER, "h_2*.csv")
+                Dim hFiles() As String = Directory.GetFiles(FAComST.gsDATAFOLDER, "h_2*.csv")
 
-                If ImportFiles Is Nothing OrElse UBound(ImportFiles) < 0 Then
+                If hFiles Is Nothing OrElse UBound(hFiles) < 0 Then
 
                 Else
 
                     '配列をソートする
-                    Array.Sort(ImportFiles)
+                    Array.Sort(hFiles)
                 End If
 
 
                 Dim NowName As String
                 ' With no files, the upper bound is -1 and the loop is skipped. The code then goes
                 ' straight to creating a new record.
-                For i As Integer = 0 To UBound(ImportFiles)
+                For i As Integer = 0 To UBound(hFiles)
 
                     ' Column 1 of every loaded row is compared as the subject name below. Only the
                     ' CSV value is trimmed; BaseName is compared as it stands.
-                    FAHSM1.sb_arrCsvData(ImportFiles(i))
+                    FAHSM1.sb_arrCsvData(hFiles(i))
                     Try
 
                         '該当者の情報を変数に取り出し
