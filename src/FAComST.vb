@@ -12,7 +12,7 @@ Imports System.Drawing.Printing
 Imports System.IO.Compression
 
 ''' <summary>
-''' Shared helpers. Several functions pass results through public fields (gsTXRS, gsTXEX, gsSEP), so
+''' Shared helpers. Several functions pass data through public fields (gsTXRS, gsTXEX, gsSEP), so
 ''' each call overwrites what the previous one left there.
 ''' </summary>
 Friend Module FAComST
